@@ -1,0 +1,51 @@
+Partial Public Class EmployInput
+    Inherits TellaNex.Common.Forms.InputLogBaseForm
+
+    Friend WithEvents txtPrefectureC As Smart.Common.ControlLibrary.TextBox
+    Friend WithEvents txtZipCodeC As Smart.Common.ControlLibrary.MaskedTextBox
+    Friend WithEvents txtMailAddress As Smart.Common.ControlLibrary.TextBox
+    Friend WithEvents lblPortableTitle As System.Windows.Forms.Label
+    Friend WithEvents lblMailTitle As System.Windows.Forms.Label
+    Friend WithEvents lblMailPortableTitle As System.Windows.Forms.Label
+    Friend WithEvents lblMailHouseTitle As System.Windows.Forms.Label
+    Friend WithEvents picPhoto As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPhotoTitle As System.Windows.Forms.Label
+    Friend WithEvents btnReference As System.Windows.Forms.Button
+    Friend WithEvents lblFamilyInformationTitle As System.Windows.Forms.Label
+    Friend WithEvents lblDependentCountTitle As System.Windows.Forms.Label
+    Friend WithEvents lblMarriedCheckTitle As System.Windows.Forms.Label
+    Friend WithEvents lblDependentCheckTitle As System.Windows.Forms.Label
+    Friend WithEvents txtDependentCount As Smart.Common.ControlLibrary.MaskedTextBox
+    Friend WithEvents flpMarriedCheck As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents rdoMarriedCheck2 As Smart.Common.ControlLibrary.RadioButton
+    Friend WithEvents lblNoticeClassTitle As System.Windows.Forms.Label
+    Friend WithEvents flpNoticeClass As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents rdoNoticeClass1 As Smart.Common.ControlLibrary.RadioButton
+    Friend WithEvents rdoNoticeClass2 As Smart.Common.ControlLibrary.RadioButton
+    Friend WithEvents rdoNoticeClass3 As Smart.Common.ControlLibrary.RadioButton
+    Friend WithEvents tabHistoryInfomation As System.Windows.Forms.TabControl
+    Friend WithEvents tbpExamineeSchoolHistory As System.Windows.Forms.TabPage
+    Friend WithEvents tbpExamineeCompanyHistory As System.Windows.Forms.TabPage
+    Friend WithEvents txtTimingS As Smart.Common.ControlLibrary.MaskedTextBox
+    Friend WithEvents txtSchoolName As Smart.Common.ControlLibrary.TextBox
+    Friend WithEvents btnDeleteExamineeSchoolHistory As System.Windows.Forms.Button
+    Friend WithEvents btnUpdateExamineeSchoolHistory As System.Windows.Forms.Button
+    Friend WithEvents lstExamineeSchoolHistory As System.Windows.Forms.ListBox
+    Friend WithEvents lblSchoolClassTitle As System.Windows.Forms.Label
+    Friend WithEvents lblSchoolTimingTitle As System.Windows.Forms.Label
+    Friend WithEvents lblSchoolNameTitle As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents tbpExamineeQualification As System.Windows.Forms.TabPage
+    Friend WithEvents lstExamineeQualification As System.Windows.Forms.ListBox
+    Friend WithEvents lblQualificationTimingTitle As System.Windows.Forms.Label
+    Friend WithEvents lblQualificationNameTitle As System.Windows.Forms.Label
+    Friend WithEvents txtTimingQ As Smart.Common.ControlLibrary.MaskedTextBox
+    Friend WithEvents txtQualificationName As Smart.Common.ControlLibrary.TextBox
+    Friend WithEvents btnDeleteExamineeQualification As System.Windows.Forms.Button
+    Friend WithEvents btnUpdateExamineeQualification As System.Windows.Forms.Button
+    Friend WithEvents lblRequestDutyPlaceTitle As System.Windows.Forms.Label
+    Friend WithEvents lblHobbyTitle As System.Windows.Forms.Label
+    Friend WithEvents lblAmbitionTitle As System.Windows.Forms.Label
+    Friend WithEvents lblRequestOtherTitle As System.Windows.Forms.Label
+    Friend WithEvents lblImportantNoticeTitle As System.Windows.Forms.Label
+End Class
