@@ -22,12 +22,24 @@ Public Module TestSupport
         Dim server As New DataBaseB("PostgreSQL", "/var/run/postgresql", String.Empty, String.Empty, String.Empty)
         server.Execute("DROP DATABASE IF EXISTS " & TestDataBaseName)
         server.Execute("CREATE DATABASE " & TestDataBaseName)
-        File.WriteAllText(dataDir & "app.config", File.ReadAllText(Path.Combine(source, "app.config")).Replace("tellanex_employ<", TestDataBaseName & "<").Replace("""tellanex_employ""", """" & TestDataBaseName & """"))
+        File.WriteAllText(dataDir & "app.config", File.ReadAllText(Path.Combine(source, "app.config")).Replace("""tellanex_employ""", """" & TestDataBaseName & """"))
+        File.Copy(Path.Combine(source, "create.sql"), dataDir & "create.sql", True)
         TellaNex.Define.VariableDefine.g_rootDirDataDirPath = dataDir
-        Dim dataBase As New DataBaseB()
-        dataBase.CreateTable(Path.Combine(source, "create.sql"), dataDir & "CreateTable.log")
+        ' The start-up steps of StaticClassLibrary.Main: tables from create.sql, then the seed.
+        CallStartup("CreateTable", "Personal", "Employ")
+        CallStartup("StartupSystem")
         s_ready = True
     End Sub
+
+    ''' <summary>Runs one of the program's own start-up steps (private to StaticClassLibrary).</summary>
+    Public Function CallStartup(ByVal name As String, ParamArray args() As Object) As Object
+        Dim method As MethodInfo = GetType(TellaNex.Personal.Employ.StaticClassLibrary).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static)
+        Try
+            Return method.Invoke(Nothing, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
 
     Private Function FindRepositoryFile(ParamArray parts() As String) As String
         Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
