@@ -640,7 +640,7 @@ END_BLOCK:
     Try
       Using dialog As New OpenFileDialog()
         With dialog
-          .InitialDirectory = System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+          .InitialDirectory = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Desktop)
           .Filter = "イメージファイル(*.gif;*.jpg;*.jpeg;*.bmp;*.wmf;*.png)|*.gif;*.jpg;*.jpeg;*.bmp;*.wmf;*.png|すべてのファイル(*.*)|*.*"
           .FilterIndex = 1
           .Title = "表示する地図画像を選択してください"

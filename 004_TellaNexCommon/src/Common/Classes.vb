@@ -102,6 +102,29 @@ Namespace Common
             Return column
         End Function
 
+        ''' <summary>
+        ''' 一覧のマスク付き入力列を作成(入力できる桁数はマスクの桁数まで、値は文字列のまま)
+        ''' </summary>
+        Public Function MakeDataGridViewMaskedTextBoxColumn(ByVal name As String, ByVal headerText As String, ByVal width As Integer, ByVal [readOnly] As Boolean, ByVal visible As Boolean, ByVal mask As String, ByVal alignment As DataGridViewContentAlignment, ByVal resizable As DataGridViewTriState, ByVal frozen As Boolean, ByVal sortMode As DataGridViewColumnSortMode, ByVal toolTipText As String) As DataGridViewColumn
+            Return MakeDataGridViewTextBoxColumn(name, headerText, width, [readOnly], visible, alignment, resizable, frozen, sortMode, mask.Length, toolTipText)
+        End Function
+
+        ''' <summary>
+        ''' 一覧のコンボボックス列を作成(値と表示はリストの member 列)
+        ''' </summary>
+        Public Function MakeDataGridViewDataGridViewComboBoxColumn(ByVal name As String, ByVal member As String, ByVal dataSource As Object, ByVal headerText As String, ByVal width As Integer, ByVal [readOnly] As Boolean, ByVal visible As Boolean, ByVal dropDownWidth As Integer, ByVal maxDropDownItems As Integer, ByVal alignment As DataGridViewContentAlignment, ByVal resizable As DataGridViewTriState, ByVal frozen As Boolean, ByVal displayStyle As DataGridViewComboBoxDisplayStyle, ByVal sortMode As DataGridViewColumnSortMode, ByVal toolTipText As String) As DataGridViewColumn
+            Dim column As New DataGridViewComboBoxColumn()
+            column.DisplayMember = member
+            column.ValueMember = member
+            column.DataSource = dataSource
+            column.DropDownWidth = dropDownWidth
+            column.MaxDropDownItems = maxDropDownItems
+            column.DisplayStyle = displayStyle
+            column.DefaultCellStyle.Alignment = alignment
+            SetColumn(column, name, headerText, width, [readOnly], visible, resizable, frozen, sortMode, toolTipText)
+            Return column
+        End Function
+
         Private Sub SetColumn(ByVal column As DataGridViewColumn, ByVal name As String, ByVal headerText As String, ByVal width As Integer, ByVal [readOnly] As Boolean, ByVal visible As Boolean, ByVal resizable As DataGridViewTriState, ByVal frozen As Boolean, ByVal sortMode As DataGridViewColumnSortMode, ByVal toolTipText As String)
             column.Name = name
             column.DataPropertyName = name
