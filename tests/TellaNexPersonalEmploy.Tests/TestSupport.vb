@@ -10,7 +10,8 @@ Imports TellaNex.Business
 ''' </summary>
 Public Module TestSupport
 
-    Private Const TestDataBaseName As String = "tellanex_employ_test"
+    ' TELLANEX_TEST_DB names another test database, so that two test runs on one machine stay apart.
+    Private ReadOnly TestDataBaseName As String = If(System.Environment.GetEnvironmentVariable("TELLANEX_TEST_DB"), "tellanex_employ_test")
     Private s_ready As Boolean = False
 
     ''' <summary>Drops and makes the test database from create.sql, once per run, and points the data folder at it.</summary>
