@@ -561,13 +561,13 @@ Partial Public Class EmployInput
                         Me.lstExamineeSchoolHistory.Items.Insert(0, schoolHistory)
                         Me.lstSchoolName.Items.Insert(0, Me.txtSchoolName.Text.Trim)
                     End If
+                    ' The inputs are cleared once the entry is taken.
+                    Me.txtSchoolName.Clear()
+                    Me.txtTimingS.Clear()
+                    Me.cboSchoolHistoryClass.Text = String.Empty
+                Else
+                    ShowExclamationMessage("取得年月の形式が正しくありません", Me.FormTitle, 100)
                 End If
-                ' The inputs are cleared once all three fields were filled.
-                Me.txtSchoolName.Clear()
-                Me.txtTimingS.Clear()
-                Me.cboSchoolHistoryClass.Text = String.Empty
-            Else
-                ShowExclamationMessage("取得年月の形式が正しくありません", Me.FormTitle, 100)
             End If
 
         Catch ex As Exception
@@ -717,12 +717,12 @@ Partial Public Class EmployInput
                         Me.lstExamineeCompanyHistory.Items.Insert(0, compayHistory)
                         Me.lstCompanyName.Items.Insert(0, Me.txtCompanyName.Text.Trim)
                     End If
+                    Me.txtCompanyName.Clear()
+                    Me.txtTimingC.Clear()
+                    Me.cboCompanyHistoryClass.Text = String.Empty
+                Else
+                    ShowExclamationMessage("取得年月の形式が正しくありません", Me.FormTitle, 100)
                 End If
-                Me.txtCompanyName.Clear()
-                Me.txtTimingC.Clear()
-                Me.cboCompanyHistoryClass.Text = String.Empty
-            Else
-                ShowExclamationMessage("取得年月の形式が正しくありません", Me.FormTitle, 100)
             End If
 
         Catch ex As Exception

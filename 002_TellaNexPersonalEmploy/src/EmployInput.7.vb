@@ -115,8 +115,7 @@ Partial Public Class EmployInput
             txtBirthdayMonth.Clear()
             txtBirthdayDay.Clear()
             lblAge.Text = String.Empty
-            ' The photo is dropped by removing the image reference only.
-            picPhoto.Image = Nothing                '写真
+            SetDefaultImage()                       '写真
             txtIntroducer.Clear()                   '紹介者
             txtPortablephone.Clear()                '携帯電話
             rdoNoticeClass1.Checked = True          '帯電通知

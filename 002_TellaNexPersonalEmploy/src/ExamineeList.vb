@@ -1071,9 +1071,8 @@ Public Class ExamineeList
             '列幅調整処理
             InitializeColumnWidth()
 
-            ' dt holds the this-time table at this point, so the count shown is the number of rows
-            ' in the this-time list.
-            Me.lblSearchResult.Text = String.Format("{0} 件", dt.Rows.Count.ToString("###,##0"))
+            ' The count is the number of search hits, the rows of the left list.
+            Me.lblSearchResult.Text = String.Format("{0} 件", Me.dgvExamineeInfoLastTime.Rows.Count.ToString("###,##0"))
 
         Catch ex As Exception
 

@@ -2,7 +2,7 @@ Namespace InheritFormLibrary
 
     ''' <summary>
     ''' 全画面の基底フォーム
-    ''' 画面名・ファンクションキーのボタン(Esc, F1～F12)・ステータスバー・メッセージ表示を持つ。
+    ''' 画面名・その下に並ぶファンクションキーのボタン(Esc, F1～F12)・ステータスバー・メッセージ表示を持つ。
     ''' Esc, F1～F12 キーは対応するボタンを押す。
     ''' </summary>
     Public Class BaseForm
@@ -41,26 +41,28 @@ Namespace InheritFormLibrary
             Me.SuspendLayout()
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
             Me.ClientSize = New System.Drawing.Size(1018, 741)
-            Me.Font = New System.Drawing.Font("IPAGothic", 9.0!)
+            Me.Font = New System.Drawing.Font("IPAGothic", 8.25!)
             Me.KeyPreview = True
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 
             Me.lblFormTitle.Location = New System.Drawing.Point(0, 0)
-            Me.lblFormTitle.Size = New System.Drawing.Size(1018, 40)
+            Me.lblFormTitle.Size = New System.Drawing.Size(1018, 28)
             Me.lblFormTitle.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
             Me.lblFormTitle.BackColor = System.Drawing.Color.Navy
             Me.lblFormTitle.ForeColor = System.Drawing.Color.White
-            Me.lblFormTitle.Font = New System.Drawing.Font("IPAGothic", 16.0!, System.Drawing.FontStyle.Bold)
+            Me.lblFormTitle.Font = New System.Drawing.Font("IPAGothic", 14.0!, System.Drawing.FontStyle.Bold)
             Me.lblFormTitle.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
             Me.Controls.Add(Me.lblFormTitle)
 
             Dim buttons() As System.Windows.Forms.Button = New System.Windows.Forms.Button(12) {}
             For index As Integer = 0 To 12
                 buttons(index) = New System.Windows.Forms.Button()
-                buttons(index).Size = New System.Drawing.Size(74, 60)
-                buttons(index).Location = New System.Drawing.Point(8 + index * 77, 655)
-                buttons(index).Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left
+                buttons(index).Size = New System.Drawing.Size(74, 54)
+                buttons(index).Location = New System.Drawing.Point(4 + index * 78, 30)
+                buttons(index).Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left
                 buttons(index).TabStop = False
+                ' 画面の処理より先に登録し、押されたときは一覧の編集中の行を確定してから処理させる
+                AddHandler buttons(index).Click, AddressOf CommitGridEdits
                 If index = 0 Then
                     buttons(index).Text = "戻る" & vbCrLf & vbCrLf & "Esc"
                 Else
@@ -87,6 +89,23 @@ Namespace InheritFormLibrary
             Me.ssDescription.Items.Add(Me.tsslDescription)
             Me.Controls.Add(Me.ssDescription)
             Me.ResumeLayout(False)
+        End Sub
+
+        ''' <summary>
+        ''' 一覧(DataGridView)の編集中のセルと行を確定する
+        ''' </summary>
+        ''' <remarks>Mono の DataGridView はフォーカスを失っても行の編集を終えず、行が Modified にならないため。</remarks>
+        Private Sub CommitGridEdits(ByVal sender As Object, ByVal e As System.EventArgs)
+            Dim parents As New System.Collections.Generic.Stack(Of System.Windows.Forms.Control)({Me})
+            While parents.Count > 0
+                For Each child As System.Windows.Forms.Control In parents.Pop().Controls
+                    Dim grid As System.Windows.Forms.DataGridView = TryCast(child, System.Windows.Forms.DataGridView)
+                    If grid IsNot Nothing AndAlso grid.DataSource IsNot Nothing AndAlso grid.EndEdit() Then
+                        grid.BindingContext(grid.DataSource, grid.DataMember).EndCurrentEdit()
+                    End If
+                    parents.Push(child)
+                Next
+            End While
         End Sub
 
         ''' <summary>

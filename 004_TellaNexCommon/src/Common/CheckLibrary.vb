@@ -19,11 +19,11 @@ Namespace Common
             m_toolTip = toolTip
         End Sub
 
-        ''' <summary>未入力(パネルは中のどれか1つに入力があればよい、コンボは未選択)</summary>
+        ''' <summary>未入力(パネルは中のどれか1つに入力があればよい、コンボは未選択か空の行を選択)</summary>
         Public Sub CheckNotInput(ByVal target As Control)
             Dim isEmpty As Boolean
             If TypeOf target Is ComboBox Then
-                isEmpty = DirectCast(target, ComboBox).SelectedIndex < 0 AndAlso DirectCast(target, ComboBox).Text.Trim() = String.Empty
+                isEmpty = DirectCast(target, ComboBox).Text.Trim() = String.Empty
             ElseIf TypeOf target Is TextBoxBase Then
                 isEmpty = GetInputText(target) = String.Empty
             Else
