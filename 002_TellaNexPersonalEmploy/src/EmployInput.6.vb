@@ -44,8 +44,8 @@ Partial Public Class EmployInput
 
 
             '加工データを再作成
-            Dim filePath As String = String.Format("{0}\{1}.jpg", VariableDefine.g_systemDataDirPath _
-                                                                  , lblExamineeNo.Text)
+            ' Joined with the system separator: Image.Save writes through libgdiplus, which does not map "\".
+            Dim filePath As String = System.IO.Path.Combine(VariableDefine.g_systemDataDirPath, lblExamineeNo.Text & ".jpg")
 
             ' Image.Save fails when the folder is missing, so the folder is created first.
             If Not System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(filePath)) Then

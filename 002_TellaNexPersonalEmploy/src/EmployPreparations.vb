@@ -1248,7 +1248,7 @@ END_BLOCK:
 
     Try
       '画面の画像をバイナリに変換して取得
-      binFilePath = String.Format("{0}\{1}.jpg", VariableDefine.g_systemDataDirPath, Me.lblEmployTestID.Text)
+      binFilePath = System.IO.Path.Combine(VariableDefine.g_systemDataDirPath, Me.lblEmployTestID.Text & ".jpg")
       ' The picture is written to a temporary file, read back as bytes and deleted. The file
       ' extension does not pick the encoder; an image with no encoder for its own format is saved
       ' as PNG.

@@ -313,7 +313,9 @@ Public Class ExamineeList
             If 0 < dgvExamineeInfoThisTime.SelectedRows.Count Then
 
                 For Each row In dgvExamineeInfoThisTime.SelectedRows
-                    Me.dgvExamineeInfoThisTime.Rows.Remove(row)
+                    ' The row is deleted in the bound table (the save reads its RowState); Mono's
+                    ' Rows.Remove drops a grid row but leaves the table as it was.
+                    DirectCast(row.DataBoundItem, DataRowView).Delete()
                 Next
 
             End If
@@ -335,7 +337,7 @@ Public Class ExamineeList
                 ' The loop runs from the last row down because removing a row shifts the indexes
                 ' of the rows after it.
                 For rowIndex As Integer = .Count - 1 To 0 Step -1
-                    Me.dgvExamineeInfoThisTime.Rows.Remove(.Item(rowIndex))
+                    DirectCast(.Item(rowIndex).DataBoundItem, DataRowView).Delete()
                 Next
 
             End With

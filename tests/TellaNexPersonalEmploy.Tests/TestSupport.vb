@@ -13,6 +13,7 @@ Public Module TestSupport
     ' TELLANEX_TEST_DB names another test database, so that two test runs on one machine stay apart.
     Private ReadOnly TestDataBaseName As String = If(System.Environment.GetEnvironmentVariable("TELLANEX_TEST_DB"), "tellanex_employ_test")
     Private s_ready As Boolean = False
+    Private s_depth As Integer = 0
 
     ''' <summary>Drops and makes the test database from create.sql, once per run, and points the data folder at it.</summary>
     Public Sub UseTestDatabase()
@@ -25,6 +26,8 @@ Public Module TestSupport
         server.Execute("CREATE DATABASE " & TestDataBaseName)
         File.WriteAllText(dataDir & "app.config", File.ReadAllText(Path.Combine(source, "app.config")).Replace("""tellanex_employ""", """" & TestDataBaseName & """"))
         File.Copy(Path.Combine(source, "create.sql"), dataDir & "create.sql", True)
+        ' The program's folders as setup.sh registers them; then the data folder of the tests.
+        CallStartup("ReadRegistry", "Personal", "Employ")
         TellaNex.Define.VariableDefine.g_rootDirDataDirPath = dataDir
         ' The start-up steps of StaticClassLibrary.Main: tables from create.sql, then the seed.
         CallStartup("CreateTable", "Personal", "Employ")
@@ -104,26 +107,51 @@ Public Module TestSupport
         Dim queue As New Queue(Of DialogResult)(If(answers, New DialogResult() {}))
         Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim handled As New HashSet(Of Form)()
-        Using timer As New Timer()
-            timer.Interval = 50
-            AddHandler timer.Tick, Sub()
-                                       For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If known.Contains(open) OrElse handled.Contains(open) OrElse Not open.Visible Then Continue For
-                                           handled.Add(open)
-                                           If open.GetType().Name = "MessageBoxForm" Then
-                                               shown.Messages.Add(GetField(Of String)(open, "msgbox_text"))
-                                               open.DialogResult = If(queue.Count > 0, queue.Dequeue(), DialogResult.OK)
-                                           Else
-                                               shown.Forms.Add(open.GetType().Name)
-                                               If onDialog IsNot Nothing Then onDialog(open)
-                                               If open.Visible Then open.Close()
-                                           End If
-                                       Next
-                                   End Sub
-            timer.Start()
-            action()
-            Application.DoEvents()
+        Dim failure As Exception = Nothing
+        Dim active As Boolean = True
+        ' Only the innermost Answering answers, so that a nested one sees its own message boxes.
+        s_depth += 1
+        Dim level As Integer = s_depth
+        Dim scan As Action = Sub()
+                                 If Not active OrElse level <> s_depth Then Return
+                                 For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If known.Contains(open) OrElse handled.Contains(open) OrElse Not open.Visible Then Continue For
+                                     handled.Add(open)
+                                     If open.GetType().Name = "MessageBoxForm" Then
+                                         shown.Messages.Add(GetField(Of String)(open, "msgbox_text"))
+                                         open.DialogResult = If(queue.Count > 0, queue.Dequeue(), DialogResult.OK)
+                                     Else
+                                         shown.Forms.Add(open.GetType().Name)
+                                         ' A failed assertion inside a dialog is kept and thrown once the action is back.
+                                         Try
+                                             If onDialog IsNot Nothing Then onDialog(open)
+                                         Catch ex As Exception
+                                             If failure Is Nothing Then failure = ex
+                                         End Try
+                                         If open.Visible Then open.Close()
+                                     End If
+                                 Next
+                             End Sub
+        ' A thread timer posts the scan to this thread's message loop, so that it also runs inside
+        ' the nested loops of dialogs that onDialog opens (a Forms timer does not re-enter).
+        Using marshal As New Control()
+            Dim handle As IntPtr = marshal.Handle
+            Using timer As New System.Threading.Timer(Sub(state)
+                                                          Try
+                                                              If active Then marshal.BeginInvoke(scan)
+                                                          Catch ex As Exception
+                                                          End Try
+                                                      End Sub, Nothing, 50, 50)
+                Try
+                    action()
+                    Application.DoEvents()
+                Finally
+                    active = False
+                    s_depth -= 1
+                End Try
+            End Using
         End Using
+        If failure IsNot Nothing Then Throw New Exception("In a dialog: " & failure.Message, failure)
         Return shown
     End Function
 
