@@ -67,7 +67,7 @@ Public Class ResultsTests
 
     ''' <summary>Presses a key on the form as the user does (the base form focuses the button, then clicks it).</summary>
     Private Shared Sub Key(ByVal form As Form, ByVal keyCode As Keys)
-        CallMethod(form, "OnKeyDown", New KeyEventArgs(keyCode))
+        CallMethod(form, "ProcessCmdKey", New Message(), keyCode)
         Application.DoEvents()
     End Sub
 

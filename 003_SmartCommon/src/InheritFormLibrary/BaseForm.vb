@@ -42,7 +42,6 @@ Namespace InheritFormLibrary
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
             Me.ClientSize = New System.Drawing.Size(1018, 741)
             Me.Font = New System.Drawing.Font("IPAGothic", 8.25!)
-            Me.KeyPreview = True
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 
             Me.lblFormTitle.Location = New System.Drawing.Point(0, 0)
@@ -109,38 +108,35 @@ Namespace InheritFormLibrary
         End Sub
 
         ''' <summary>
-        ''' Esc, F1～F12 キーで対応するボタンを押す
+        ''' Esc, F1～F12 キーで対応するボタンを押す(どの入力項目にフォーカスがあっても)
         ''' </summary>
-        Protected Overrides Sub OnKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs)
+        Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
             Dim target As System.Windows.Forms.Button = Nothing
-            If e.Modifiers = System.Windows.Forms.Keys.None Then
-                Select Case e.KeyCode
-                    Case System.Windows.Forms.Keys.Escape : target = Me.btnEsc
-                    Case System.Windows.Forms.Keys.F1 : target = Me.btnF1
-                    Case System.Windows.Forms.Keys.F2 : target = Me.btnF2
-                    Case System.Windows.Forms.Keys.F3 : target = Me.btnF3
-                    Case System.Windows.Forms.Keys.F4 : target = Me.btnF4
-                    Case System.Windows.Forms.Keys.F5 : target = Me.btnF5
-                    Case System.Windows.Forms.Keys.F6 : target = Me.btnF6
-                    Case System.Windows.Forms.Keys.F7 : target = Me.btnF7
-                    Case System.Windows.Forms.Keys.F8 : target = Me.btnF8
-                    Case System.Windows.Forms.Keys.F9 : target = Me.btnF9
-                    Case System.Windows.Forms.Keys.F10 : target = Me.btnF10
-                    Case System.Windows.Forms.Keys.F11 : target = Me.btnF11
-                    Case System.Windows.Forms.Keys.F12 : target = Me.btnF12
-                End Select
+            Select Case keyData
+                Case System.Windows.Forms.Keys.Escape : target = Me.btnEsc
+                Case System.Windows.Forms.Keys.F1 : target = Me.btnF1
+                Case System.Windows.Forms.Keys.F2 : target = Me.btnF2
+                Case System.Windows.Forms.Keys.F3 : target = Me.btnF3
+                Case System.Windows.Forms.Keys.F4 : target = Me.btnF4
+                Case System.Windows.Forms.Keys.F5 : target = Me.btnF5
+                Case System.Windows.Forms.Keys.F6 : target = Me.btnF6
+                Case System.Windows.Forms.Keys.F7 : target = Me.btnF7
+                Case System.Windows.Forms.Keys.F8 : target = Me.btnF8
+                Case System.Windows.Forms.Keys.F9 : target = Me.btnF9
+                Case System.Windows.Forms.Keys.F10 : target = Me.btnF10
+                Case System.Windows.Forms.Keys.F11 : target = Me.btnF11
+                Case System.Windows.Forms.Keys.F12 : target = Me.btnF12
+            End Select
+            If target Is Nothing Then
+                Return MyBase.ProcessCmdKey(msg, keyData)
             End If
-            If target IsNot Nothing Then
-                e.Handled = True
-                If target.Visible AndAlso target.Enabled Then
-                    ' フォーカスを移して入力確定(Validated)させてから押す
-                    target.Focus()
-                    target.PerformClick()
-                End If
-                Return
+            If target.Visible AndAlso target.Enabled Then
+                ' フォーカスを移して入力確定(Validated)させてから押す
+                target.Focus()
+                target.PerformClick()
             End If
-            MyBase.OnKeyDown(e)
-        End Sub
+            Return True
+        End Function
 
         ''' <summary>警告メッセージ</summary>
         Public Sub ShowExclamationMessage(ByVal message As String, ByVal caption As String, Optional ByVal messageNo As Integer = 0)
