@@ -255,19 +255,6 @@ Public Class PreparationsTests
     End Function
 
     ''' <summary>Types a path into the open-file dialog and presses its open button.</summary>
-    Private Shared Sub ChooseFile(ByVal dialog As Form, ByVal file As String)
-        Dim all As New List(Of Control)
-        Dim queue As New Queue(Of Control)({dialog})
-        While queue.Count > 0
-            Dim c As Control = queue.Dequeue()
-            all.Add(c)
-            For Each child As Control In c.Controls
-                queue.Enqueue(child)
-            Next
-        End While
-        all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        all.OfType(Of Button)().First(Function(b) b Is dialog.AcceptButton).PerformClick()
-    End Sub
 
     <Fact>
     Public Sub Preparations_AddressSearchFillsTheAddressFromTheChosenRow()

@@ -173,4 +173,59 @@ Public Class StartupLoginMenuTests
         Assert.Null(operators.GetAccountInfo("change" & id.ToString(), "old"))
     End Sub
 
+    <Fact>
+    Public Sub ConnectionSettings_AreSavedToAppConfigByOK()
+        Dim saved As String = TellaNex.Define.VariableDefine.g_rootDirDataDirPath
+        Try
+            Using login As New Login()
+                login.Show()
+                TellaNex.Define.VariableDefine.g_rootDirDataDirPath = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & "/"
+                Dim shown As Shown = Answering(Sub() Press(login, "btnF1"), Nothing, _
+                    Sub(dialog)
+                        GetField(Of Control)(dialog, "txtServerName").Text = "/var/run/postgresql"
+                        GetField(Of Control)(dialog, "txtDataBaseName").Text = "another_db"
+                        Press(dialog, "btnF12")
+                    End Sub)
+                Assert.Equal(New String() {"ConnectInfoInput"}, shown.Forms.ToArray())
+            End Using
+            Using setting As New Smart.Common.ConfigurationSettings.ApplicationSetting(TellaNex.Define.VariableDefine.g_rootDirDataDirPath & "app.config")
+                setting.Open()
+                Assert.Equal("PostgreSQL", setting.GetValue("DataBaseSettings", "DataBaseType"))
+                Assert.Equal("another_db", setting.GetValue("DataBaseSettings", "DataBaseName"))
+            End Using
+        Finally
+            TellaNex.Define.VariableDefine.g_rootDirDataDirPath = saved
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EnvironmentSettings_SavesAnEditedValue()
+        Using form As New TellaNex.Common.Forms.Environment(AdministratorLogin())
+            form.Show()
+            Dim grid As DataGridView = GetField(Of DataGridView)(form, "dgvEnvironment")
+            Dim row As DataRow = DirectCast(grid.DataSource, DataTable).Select("EnvironmentID = 1")(0)
+            row("EnvironmentSet") = "テスト株式会社"
+            Dim shown As Shown = Answering(Sub() Press(form, "btnF12"))
+            Assert.Equal(New String() {"登録しますか？", "1 件登録しました"}, shown.Messages.ToArray())
+        End Using
+        Assert.Equal("テスト株式会社", New mtEnvironmentB().GetAccountInfo(1D)("EnvironmentSet").ToString())
+    End Sub
+
+    <Fact>
+    Public Sub PostalCodeImport_FillsTheAddressTableFromJapanPostsLayout()
+        Dim csv As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        File.WriteAllText(csv, _
+            "01101,""060  "",""0600000"",""ﾎｯｶｲﾄﾞｳ"",""ｻｯﾎﾟﾛｼﾁｭｳｵｳｸ"",""ｲｶﾆｹｲｻｲｶﾞﾅｲﾊﾞｱｲ"",""北海道"",""札幌市中央区"",""以下に掲載がない場合"",0,0,0,0,0,0" & vbCrLf & _
+            "13101,""100  "",""1000001"",""ﾄｳｷｮｳﾄ"",""ﾁﾖﾀﾞｸ"",""ﾁﾖﾀﾞ"",""東京都"",""千代田区"",""千代田"",0,0,0,0,0,0" & vbCrLf, _
+            System.Text.Encoding.GetEncoding(932))
+        Using form As New TellaNex.Common.Forms.ZipFileImport(AdministratorLogin())
+            form.Show()
+            Dim shown As Shown = Answering(Sub() Press(form, "btnF12"), Nothing, Sub(dialog) ChooseFile(dialog, csv))
+            Assert.Equal("住所データを取り込みますか？", shown.Messages(0))
+        End Using
+        Dim found As DataTable = New mtAddressB().Search("1000001", String.Empty)
+        Assert.Equal(New Object() {"東京都", "千代田区", "千代田"}, New Object() {found.Rows(0)("Address1"), found.Rows(0)("Address2"), found.Rows(0)("Address3")})
+        Assert.Equal(String.Empty, New mtAddressB().Search("0600000", String.Empty).Rows(0)("Address3").ToString())
+    End Sub
+
 End Class

@@ -92,6 +92,21 @@ Public Module TestSupport
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Picks a file in an open-file dialog as a user types its path and presses OK.</summary>
+    Public Sub ChooseFile(ByVal dialog As Form, ByVal file As String)
+        Dim all As New List(Of Control)
+        Dim queue As New Queue(Of Control)({dialog})
+        While queue.Count > 0
+            Dim c As Control = queue.Dequeue()
+            all.Add(c)
+            For Each child As Control In c.Controls
+                queue.Enqueue(child)
+            Next
+        End While
+        all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        all.OfType(Of Button)().First(Function(b) b Is dialog.AcceptButton).PerformClick()
+    End Sub
+
     ''' <summary>What a screen showed while an action ran: message texts, and the types of the other forms it opened.</summary>
     Public Class Shown
         Public ReadOnly Messages As New List(Of String)
