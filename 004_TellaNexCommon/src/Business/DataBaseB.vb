@@ -1,7 +1,6 @@
 Imports System.Data
 Imports System.IO
 Imports System.Text
-Imports System.Xml
 Imports System.Collections.Generic
 Imports Npgsql
 
@@ -48,11 +47,12 @@ Namespace Business
         Public Sub New()
             Dim settingFile As String = NormalizePath(String.Format("{0}{1}", TellaNex.Define.VariableDefine.g_rootDirDataDirPath, SETTING_FILE_NAME))
             If File.Exists(settingFile) Then
-                Dim doc As New XmlDocument()
-                doc.Load(settingFile)
-                m_dataBaseType = ReadSetting(doc, "DataBaseType")
-                m_serverName = ReadSetting(doc, "ServerName")
-                m_dataBaseName = ReadSetting(doc, "DataBaseName")
+                Using setting As New Smart.Common.ConfigurationSettings.ApplicationSetting(settingFile)
+                    setting.Open()
+                    m_dataBaseType = setting.GetValue(SETTING_SECTION, "DataBaseType")
+                    m_serverName = setting.GetValue(SETTING_SECTION, "ServerName")
+                    m_dataBaseName = setting.GetValue(SETTING_SECTION, "DataBaseName")
+                End Using
             End If
         End Sub
 
@@ -331,21 +331,6 @@ Namespace Business
             End If
             builder.Timeout = 5
             Return New NpgsqlConnection(builder.ConnectionString)
-        End Function
-
-        ''' <summary>
-        ''' 設定ファイルから DataBaseSettings の値を読む(無いときは空文字)
-        ''' </summary>
-        Private Shared Function ReadSetting(ByVal doc As XmlDocument, ByVal key As String) As String
-            For Each node As XmlNode In doc.SelectNodes(String.Format("/configuration/{0}/add", SETTING_SECTION))
-                Dim keyAttr As XmlAttribute = node.Attributes("key")
-                If keyAttr IsNot Nothing AndAlso keyAttr.Value = key Then
-                    Dim valueAttr As XmlAttribute = node.Attributes("value")
-                    If valueAttr Is Nothing Then Return String.Empty
-                    Return valueAttr.Value
-                End If
-            Next
-            Return String.Empty
         End Function
 
         ''' <summary>
