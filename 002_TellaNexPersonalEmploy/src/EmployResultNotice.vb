@@ -840,7 +840,7 @@ Public Class EmployResultNotice
     Private Function MakeEmployResultTable() As DataTable
         Try
             Using dt As New DataTable("dtExamineeTest")
-                ' Only RowState is typed (Boolean); the other columns default to String, which is
+                ' Only RowState and EmployCheck are typed (Boolean); the other columns default to String, which is
                 ' why SearchEmployResultData puts values in as text. The column order follows the
                 ' grid's.
                 dt.Columns.Add(ViewPhyColumn.RowState.ToString, GetType(Boolean))
@@ -851,7 +851,7 @@ Public Class EmployResultNotice
                 For referIndex As Integer = 0 To (Me.m_testShortName.Rows.Count - 1)
                     dt.Columns.Add(String.Format("{0}{1}", ViewPhyColumn.Test.ToString, Me.m_testShortName.Rows(referIndex).Item("TestID")))
                 Next
-                dt.Columns.Add(ViewPhyColumn.EmployCheck.ToString)
+                dt.Columns.Add(ViewPhyColumn.EmployCheck.ToString, GetType(Boolean))
                 Return dt
             End Using
 

@@ -275,9 +275,15 @@ Public Class EmployInputTests
     Public Sub ExamineeOther_ShowsTheHeaderHandsBackTheTextsOnF12Only()
         Using form As EmployInput = Open()
             Dim no As Decimal = FillNew(form, "他情報")
-            Box(form, "txtHobby").Text = "釣り"
-            Save(form)
             Dim header As String = Nothing
+            Answering(Sub() Press(form, "btnExamineeOtherEdit"), Nothing,
+                Sub(other)
+                    header = Box(other, "lblExamineeNo").Text
+                    Box(other, "txtHobby").Text = "釣り"
+                    Press(other, "btnF12")
+                End Sub)
+            Assert.Equal(no.ToString(), header)
+            Save(form)
             Dim shown As Shown = Answering(Sub() Press(form, "btnExamineeOtherEdit"), Nothing,
                 Sub(other)
                     header = Box(other, "lblExamineeNo").Text & "/" & Box(other, "lblName").Text & "/" & Box(other, "txtHobby").Text

@@ -51,6 +51,16 @@ Public Class ResultsTests
             Call New dtExamineeTestB().Excute(results)
         End Sub
 
+        ''' <summary>Marks one examinee hired, as 合否登録 saves it.</summary>
+        Public Sub Hire(ByVal examinee As Integer)
+            Dim data As New DataSet()
+            data.Tables.Add(New dtExamineeB().GetTableSchema())
+            data.Tables(0).Columns.Add("RowState")
+            AddRow(data.Tables(0), "ExamineeNO", Examinees(examinee), "EmployCheck", 1)
+            data.Tables(0).Rows(0)("RowState") = "Modified"
+            Call New dtExamineeB().ExcuteExamineeData(data)
+        End Sub
+
         Public Function Result(ByVal examinee As Integer, ByVal testID As Decimal) As DataRow
             Return New dtExamineeB().SearchExamineeInfo(ID, testID).Select("ExamineeNO = " & Examinees(examinee).ToString())(0)
         End Function
@@ -189,6 +199,7 @@ Public Class ResultsTests
         exam.SetResult(0, 1D, "PassCheck", 1)
         exam.SetResult(0, 3D, "PassCheck", 1)
         exam.SetResult(2, 1D, "PassCheck", 1)
+        exam.Hire(0)
         Using form As New EmployResultNotice(StartupLoginMenuTests.AdministratorLogin(), "採用管理メニュー")
             form.Show()
             Dim shown As Shown = Answering(Sub() Key(form, Keys.F9))
@@ -200,6 +211,7 @@ Public Class ResultsTests
             Assert.Equal("3 件", GetField(Of Label)(form, "lblSearchResult").Text)
             Dim marks As String() = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Concat(r.Cells("Test1").Value, r.Cells("Test2").Value, r.Cells("Test3").Value)).ToArray()
             Assert.Equal(New String() {"○‐○", "×‐×", "○‐×"}, marks)
+            Assert.Equal(New Object() {True, False, False}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("EmployCheck").Value).ToArray())
 
             Type(grid, 0, "RowState", True)
             Type(grid, 2, "RowState", True)

@@ -375,6 +375,15 @@ Namespace Business
 
             Dim ds As New DataSet()
             AddTable(ds, EXAMINEE, EXAMINEE_SELECT & "WHERE e.""ExamineeNO"" = @p0", number)
+            ' 新しい行は create.sql の既定値を持つ(未登録の受験者のその他情報が Sex などを読む)
+            For Each column As DataColumn In ds.Tables(EXAMINEE).Columns
+                Select Case column.ColumnName
+                    Case "EntryClass", "Sex", "NoticeClass", "MarriedCheck", "DependentCheck", "EmployCheck"
+                        column.DefaultValue = 0
+                    Case "EntryDate", "FamilyName", "FirstName", "Birthday"
+                        column.DefaultValue = String.Empty
+                End Select
+            Next
             AddTable(ds, QUALIFICATION, _
                      "SELECT x.""ExamineeNO"", x.""QualificationID"", q.""QualificationName"", x.""Timing"" " & _
                      "FROM ""dtExamineeQualification"" x LEFT JOIN ""mtQualification"" q ON q.""QualificationID"" = x.""QualificationID"" " & _
