@@ -352,7 +352,7 @@ Public Class BriefingPreparations
                 '削除処理
                 DeleteBriefingData()
 
-                If "" <> String.Empty Then
+                If "削除しました" <> String.Empty Then
                     'メッセージ表示
                     ShowInformationMessage("削除しました", Me.FormTitle)
                 End If
