@@ -279,6 +279,7 @@ Partial Public Class EmployInput
             Me.flpEntryClass.Focus()
 
         Catch ex As Exception
+            Me.Visible = True
 
             ShowExclamationMessage(ex.Message, Me.FormTitle, 100)
 
@@ -322,6 +323,7 @@ Partial Public Class EmployInput
             Me.flpEntryClass.Focus()
 
         Catch ex As Exception
+            Me.Visible = True
 
             ShowExclamationMessage(ex.Message, Me.FormTitle, 100)
 
