@@ -138,10 +138,12 @@ Partial Public Class EmployInput
                         Select Case CType([Enum].Parse(GetType(DataRowState), tmpQualificationID(3)), DataRowState)
                             ' An entry not yet saved stays Added even when edited again, because
                             ' the master row for the applicant does not exist yet.
-                            Case DataRowState.Added, DataRowState.Modified
+                            Case DataRowState.Added
                                 '追加状態に設定
                                 'データを編集
                                 prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Added.ToString)
+                            Case DataRowState.Modified
+                                prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Modified.ToString)
                             ' A saved entry becomes Modified only when the month changed.
                             ' Re-entering the same month keeps it Unchanged so that nothing is
                             ' written.
@@ -157,10 +159,13 @@ Partial Public Class EmployInput
                         End Select
 
                         '資格情報を指定のインデックスより削除して先頭に追加
-                        Me.lstQualificationID.Items.RemoveAt(tmpExamineeQualificationIndex)
-                        ' The updated ID record is moved to the top, at the position where the
-                        ' display entry was inserted.
-                        Me.lstQualificationID.Items.Insert(0, prmListData)
+                        ' The updated ID record goes to the same position as its display entry.
+                        If Me.lstExamineeQualification.Items(tmpExamineeQualificationIndex).Equals(String.Format("{0} {1}{2}", PadRight(Work_QualificationName, 40, " "c), ChrW(8), Me.txtTimingQ.Text)) Then
+                            Me.lstQualificationID.Items(tmpExamineeQualificationIndex) = prmListData
+                        Else
+                            Me.lstQualificationID.Items.RemoveAt(tmpExamineeQualificationIndex)
+                            Me.lstQualificationID.Items.Insert(0, prmListData)
+                        End If
                     Else
                         'データを編集
                         prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Added.ToString)
