@@ -59,7 +59,7 @@ Partial Public Class EmployInput
 
             'データセット
             Using fs As New System.IO.FileStream(filePath, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-                ReDim photoBytes(CInt(fs.Length))
+                ReDim photoBytes(CInt(fs.Length) - 1)
                 fs.Read(photoBytes, 0, CInt(fs.Length))
                 fs.Close()
             End Using
@@ -379,7 +379,7 @@ Partial Public Class EmployInput
                     ' tagged Added. The table therefore mirrors the list as it stands rather than
                     ' tracking earlier rows.
                     .Item("SchoolHistoryID") = index + 1
-                    .Item("Timing") = work(1).Replace("/", String.Empty)
+                    .Item("Timing") = work(1).Trim().Replace("/", String.Empty)
                     ' The name comes from lstSchoolName at the same index, because the display
                     ' entry carries it padded to 40 characters. Both lists must keep the same
                     ' order and count.
@@ -438,7 +438,7 @@ Partial Public Class EmployInput
                     ' IDs are renumbered from 1 in list order on every collect, the same way as
                     ' school history, and every row is tagged Added.
                     .Item("CompanyHistoryID") = index + 1
-                    .Item("Timing") = work(1).Replace("/", String.Empty)
+                    .Item("Timing") = work(1).Trim().Replace("/", String.Empty)
                     ' The name comes from lstCompanyName at the same index, so the two lists must
                     ' stay aligned.
                     .Item("CompanyName") = lstCompanyName.Items(index).ToString()
@@ -688,6 +688,8 @@ Partial Public Class EmployInput
 
                 qualificationID = dr("QualificationID").ToString()
                 rowState = dr("RowState").ToString()
+                qualificationName = String.Empty
+                timing = String.Empty
                 If Not dr.IsNull("QualificationName") Then
                     qualificationName = dr("QualificationName").ToString()
                     qualificationName = StringUtility.PadRight(qualificationName, 40, " "c)
