@@ -297,6 +297,8 @@ Partial Public Class EmployInput
             ' columns. An empty table just leaves both lists cleared.
             For Each dr As DataRow In dt.Rows
 
+                strName = String.Empty
+                strTiming = String.Empty
                 id = dr("QualificationID").ToString
                 strState = dr("RowState").ToString
 
