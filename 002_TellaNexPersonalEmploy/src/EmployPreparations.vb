@@ -452,9 +452,9 @@ Public Class EmployPreparations
         '追加済みか？
         For i As Integer = 0 To Me.lstTestName.Items.Count - 1
           ' lstTestName and lstTestID are parallel lists: the same index is the same test, so
-          ' every insert or removal below is done on both at that index. The first shown name that
-          ' begins with the typed text counts as already added.
-          If Me.lstTestName.Items(i).ToString.StartsWith(testName) Then
+          ' every insert or removal below is done on both at that index. A shown name equal to the
+          ' typed text counts as already added.
+          If Me.lstTestName.Items(i).ToString.Equals(testName) Then
             itemIndex = i
             Exit For
           End If
@@ -664,19 +664,22 @@ END_BLOCK:
     Dim bmp As Bitmap = Nothing
 
     Try
-      ' The old image is disposed before it is replaced so its GDI+ resources are freed at once.
+      ' An image made by FromStream needs its stream for as long as it lives. The copy made by New
+      ' Bitmap(img) is what the PictureBox keeps, so the stream can close and the file is not left
+      ' locked.
+      Using fs As New FileStream(imageFilePath, FileMode.Open, FileAccess.Read)
+        Using img As Image = Image.FromStream(fs)
+          bmp = New Bitmap(img)
+        End Using
+      End Using
+
+      ' The old image is disposed once the new one has loaded, so its GDI+ resources are freed at once.
       If Me.picMap.Image IsNot Nothing Then
         Me.picMap.Image.Dispose()
         Me.picMap.Image = Nothing
       End If
-
-      ' A Bitmap made by FromStream needs its stream for as long as it lives. The copy made by New
-      ' Bitmap(bmp) is what the PictureBox keeps, so the stream can close and the file is not left
-      ' locked.
-      Using fs As New FileStream(imageFilePath, FileMode.Open, FileAccess.Read)
-        bmp = CType(Bitmap.FromStream(fs), Bitmap)
-        Me.picMap.Image = New Bitmap(bmp)
-      End Using
+      Me.picMap.Image = bmp
+      bmp = Nothing
     Catch ex As Exception
       Throw
     Finally
@@ -1254,7 +1257,7 @@ END_BLOCK:
       ' as PNG.
       Me.picMap.Image.Save(binFilePath)
       Using fs As New FileStream(binFilePath, FileMode.OpenOrCreate, FileAccess.Read)
-        buff = New Byte(CInt(fs.Length)) {}
+        buff = New Byte(CInt(fs.Length) - 1) {}
         fs.Read(buff, 0, CInt(fs.Length))
         fs.Close()
       End Using
@@ -1408,6 +1411,7 @@ END_BLOCK:
       For Each dr As DataRow In dt.Rows
         testID = dr("TestID").ToString
         rowState = dr("RowState").ToString
+        testName = String.Empty
         If dr.IsNull("TestName") = False Then
           testName = dr("TestName").ToString
         End If
