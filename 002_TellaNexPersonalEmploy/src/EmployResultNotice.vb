@@ -71,6 +71,8 @@ Public Class EmployResultNotice
 #Region "ファイルスコープ変数"
     ''' <summary>試験名称テーブル</summary>
     Private m_testShortName As DataTable
+    ''' <summary>The test the grid was last searched with.</summary>
+    Private m_searchedEmployTestID As Decimal
 #End Region
 
 #Region "フォームロードイベント"
@@ -252,23 +254,22 @@ Public Class EmployResultNotice
         Try
             '採用試験の存在チェック
             If Me.cboEmployTest.SelectedValue Is Nothing Then
-                ' CDec of Nothing gives 0; this check keeps that value from reaching the report
-                ' query, and it runs before the wait cursor is set.
+                ' An unselected test is refused here, before the wait cursor is set.
                 Throw New ArgumentException("有効な採用試験が設定されていません")
             End If
 
             Me.Cursor = Cursors.WaitCursor
 
             '採用試験IDを取得
-            employTestID = CDec(Me.cboEmployTest.SelectedValue)
+            employTestID = Me.m_searchedEmployTestID
 
             '発行対象の受付番号を取得する
             targetExamineeNos = Me.GetTargetExamineeNoList()
 
             '帳票データを取得する
             rtEmployReportB = New rtEmployReportB(Me.m_loginInfo.OperatorID)
-            ' The test is read from the combo box at print time, which may differ from the one the
-            ' grid was last searched with. The examinee numbers come from the ticked rows.
+            ' The test is the one the grid was last searched with. The examinee numbers come from
+            ' the ticked rows.
             printTarget = rtEmployReportB.GetEmployTestNoPassData(employTestID, targetExamineeNos)
 
             '帳票を表示する
@@ -317,7 +318,7 @@ Public Class EmployResultNotice
             Me.Cursor = Cursors.WaitCursor
 
             '採用試験IDを取得
-            employTestID = CDec(Me.cboEmployTest.SelectedValue)
+            employTestID = Me.m_searchedEmployTestID
 
             '発行対象の受付番号を取得する
             targetExamineeNos = Me.GetTargetExamineeNoList()
@@ -369,7 +370,7 @@ Public Class EmployResultNotice
             Me.Cursor = Cursors.WaitCursor
 
             '採用試験IDを取得
-            employTestID = CDec(Me.cboEmployTest.SelectedValue)
+            employTestID = Me.m_searchedEmployTestID
 
             '発行対象の受付番号を取得する
             targetExamineeNos = Me.GetTargetExamineeNoList()
@@ -421,7 +422,7 @@ Public Class EmployResultNotice
             Me.Cursor = Cursors.WaitCursor
 
             '採用試験IDを取得
-            employTestID = CDec(Me.cboEmployTest.SelectedValue)
+            employTestID = Me.m_searchedEmployTestID
 
             '発行対象の受付番号を取得する
             targetExamineeNos = Me.GetTargetExamineeNoList()
@@ -804,6 +805,7 @@ Public Class EmployResultNotice
 
             'テーブルのデータを元にグリッドを表示する
             Me.dgvEmployResultInfo.DataSource = dtView
+            Me.m_searchedEmployTestID = selectedEmployTestID
             Me.InitializeColumnWidth()
 
             ' The grid takes focus by Tab only when it has rows.
