@@ -119,8 +119,10 @@ Partial Public Class EntryInput
                         ' the month is the same and becomes Modified when it differs. Both sides
                         ' compare the slash-free yyyyMM form.
                         Select Case CType([Enum].Parse(GetType(DataRowState), tmpArray(3)), DataRowState)
-                            Case DataRowState.Added, DataRowState.Modified
+                            Case DataRowState.Added
                                 qualificationData = String.Format("{1}{0}{2}", ControlChars.Back, qualificationData, DataRowState.Added.ToString)
+                            Case DataRowState.Modified
+                                qualificationData = String.Format("{1}{0}{2}", ControlChars.Back, qualificationData, DataRowState.Modified.ToString)
                             Case DataRowState.Unchanged
                                 If (qualificationTiming.Equals(tmpArray(1))) Then
                                     qualificationData = String.Format("{1}{0}{2}", ControlChars.Back, qualificationData, DataRowState.Unchanged.ToString)
@@ -259,6 +261,8 @@ Partial Public Class EntryInput
             End Using
 
         Catch ex As Exception
+            ShowExclamationMessage(ex.Message, Me.FormTitle, 100)
+            txtQualificationName.Focus()
         End Try
 
     End Sub
@@ -691,6 +695,9 @@ Partial Public Class EntryInput
                 Me.lblEntryDate.Text = .Item("EntryDate").ToString
 
             End With
+
+            '応募者データに新規行を追加
+            applicantData.Tables("dtApplicant").Rows.Add(applicantRow)
 
             Call SetEditMode(DataRowState.Added)
 
