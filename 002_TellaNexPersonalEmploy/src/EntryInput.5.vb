@@ -374,6 +374,8 @@ Partial Public Class EntryInput
             lstQualificationDelete.Items.Clear() '削除対象資格IDリストボックスを初期化
 
             For Each rowQualificationData In dt.Rows
+                qualificationName = String.Empty
+                qualificationtiming = String.Empty
                 qualificationID = rowQualificationData("QualificationID").ToString
                 rowState = rowQualificationData("RowState").ToString
                 If rowQualificationData.IsNull("QualificationName") = False Then
@@ -390,7 +392,7 @@ Partial Public Class EntryInput
 
                 If qualificationName <> String.Empty OrElse qualificationtiming <> String.Empty Then
                     '表示用資格名 + 区切り文字 + 取得時期
-                    lstQualificationInfo.Items.Add(String.Format("{0} {1}{2}", qualificationName, ControlChars.Back, qualificationtiming.Insert(4, "/")))
+                    lstQualificationInfo.Items.Add(String.Format("{0} {1}{2}", qualificationName, ControlChars.Back, If(qualificationtiming.Length >= 4, qualificationtiming.Insert(4, "/"), qualificationtiming)))
                     '更新対象資格IDの設定 + 削除対象資格IDの設定
                     lstQualificationID.Items.Add(String.Format("{1}{0}{2}{0}{3}{0}{4}", ControlChars.Back, qualificationID, qualificationtiming, qualificationName.Trim, rowState))
                 End If
