@@ -279,12 +279,12 @@ Public Class ExamineeDutyHistory
                 addr = dt.NewRow
                 l_dutyHistoryID = m_newDutyHistoryID
             ElseIf m_editMode = DataRowState.Modified Then
-                ' Modified mode writes into whichever grid row is selected now. The selection must
-                ' still be the row that was double-clicked.
-                Dim drv As DataRowView = dgvDutyHistory.SelectedRows.Item(0).DataBoundItem
-                addr = drv.Row
+                ' Modified mode writes into the row whose ID the double-click loaded, whichever
+                ' grid row is selected now.
                 ' An empty or non-numeric hidden ID makes this conversion throw.
                 l_dutyHistoryID = CType(txtDutyHistoryID.Text, Decimal)
+                Dim dt As DataTable = DirectCast(dgvDutyHistory.DataSource, DataTable)
+                addr = dt.Select("DutyHistoryID = " & l_dutyHistoryID.ToString(System.Globalization.CultureInfo.InvariantCulture))(0)
             End If
             ' Writing to the DataRow directly is not blocked by the view's AllowEdit = False. That
             ' setting only stops editing through the grid.
