@@ -432,7 +432,7 @@ Public Class ExamineeList
        dgvExamineeInfoLastTime.Enter, _
        btnAdd.Enter, _
        btnAllAdd.Enter, _
-       btnAllDelete.Enter, _
+       btnDelete.Enter, _
        btnAllDelete.Enter, _
        cboEmployTestLastTime.Enter, _
        cboTestLastTime.Enter, _
