@@ -42,18 +42,16 @@ Public Class StaticClassLibrary
             ReadRegistry("Personal", "Employ")
             ' Order matters: the settings file path comes from the registry, and seeding needs the
             ' tables that CreateTable makes.
-            If CheckSqlServerSetup() = True Then
+            '二重起動チェック
+            If CheckUtility.IsMultipleBoot Then
+                Application.Exit()
+            ElseIf CheckSqlServerSetup() = True Then
                 ' テーブル作成チェック
                 CreateTable("Personal", "Employ")
                 'システム起動
                 StartupSystem()
-                '二重起動チェック
-                If CheckUtility.IsMultipleBoot Then
-                    Application.Exit()
-                Else
-                    ' Blocks until the login form closes.
-                    System.Windows.Forms.Application.Run(New Login())
-                End If
+                ' Blocks until the login form closes.
+                System.Windows.Forms.Application.Run(New Login())
             Else
                 System.Windows.Forms.Application.Exit()
             End If
@@ -94,6 +92,7 @@ Public Class StaticClassLibrary
 
             ' システム
             registryPath.Append(String.Format("\{0}\{1}", solutionName, systemName))
+            key.Close()
             key = Registry.LocalMachine.OpenSubKey(registryPath.ToString, False)
             If key Is Nothing Then
                 Throw New ArgumentException(String.Format("レジストリキーが存在しません{0}{1}", vbCrLf, registryPath.ToString))
@@ -114,6 +113,10 @@ Public Class StaticClassLibrary
             End If
         Catch ex As Exception
             Throw
+        Finally
+            If key IsNot Nothing Then
+                key.Close()
+            End If
         End Try
 
     End Sub
