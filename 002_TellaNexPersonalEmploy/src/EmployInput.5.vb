@@ -322,7 +322,7 @@ Partial Public Class EmployInput
     Private Sub SetFileImage(ByVal imageFilePath As String)
 
         'データベース(バイナリ)用
-        Dim imgExportBmp As Bitmap = Nothing
+        Dim imgExportBmp As Image = Nothing
 
         ' The old image is disposed before the new file is read. If the file cannot be
         ' decoded, the picture box is left empty and the exception goes to the caller.
