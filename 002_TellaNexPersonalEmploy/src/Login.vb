@@ -220,6 +220,7 @@ Public Class Login
             End If
 
         Catch ex As Exception
+            Me.Visible = True
             ShowExclamationMessage(ex.Message, FormTitle, 100)
         End Try
     End Sub
