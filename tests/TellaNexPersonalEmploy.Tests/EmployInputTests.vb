@@ -74,6 +74,15 @@ Public Class EmployInputTests
             Box(form, "txtQualificationName").Text = qualification
             Box(form, "txtTimingQ").Text = "2007/11"
             Press(form, "btnUpdateExamineeQualification")
+            ' Another one on top, the first entered again unchanged, then the top one deleted.
+            Box(form, "txtQualificationName").Text = "別" & qualification
+            Box(form, "txtTimingQ").Text = "2009/01"
+            Press(form, "btnUpdateExamineeQualification")
+            Box(form, "txtQualificationName").Text = qualification
+            Box(form, "txtTimingQ").Text = "2007/11"
+            Press(form, "btnUpdateExamineeQualification")
+            GetField(Of ListBox)(form, "lstExamineeQualification").SelectedIndex = 0
+            Press(form, "btnDeleteExamineeQualification")
             Assert.Equal(New String() {"完了しました"}, Save(form))
 
             Dim ds As DataSet = New dtExamineeB().GetExamineeData(no)
@@ -170,6 +179,12 @@ Public Class EmployInputTests
             Press(form, "btnUpdateExamineeQualification")
             Save(form)
             Assert.Equal("200606", New dtExamineeB().GetExamineeData(second).Tables("dtExamineeQualification").Rows(0)("Timing"))
+            ' A stored entry whose month changes twice is still deleted from the database.
+            For Each month As String In New String() {"2006/07", "2006/08"}
+                Box(form, "txtQualificationName").Text = "簿記" & first.ToString()
+                Box(form, "txtTimingQ").Text = month
+                Press(form, "btnUpdateExamineeQualification")
+            Next
             GetField(Of ListBox)(form, "lstExamineeQualification").SelectedIndex = 0
             Press(form, "btnDeleteExamineeQualification")
             Save(form)
@@ -254,6 +269,8 @@ Public Class EmployInputTests
             End Using
             Answering(Sub() CallMethod(form, "tsmiClear_Click", form, EventArgs.Empty))
             Assert.NotEqual(30, GetField(Of PictureBox)(form, "picPhoto").Image.Width)
+            CallMethod(form, "SetFileImage", WriteMetafile())
+            Assert.Equal(100, GetField(Of PictureBox)(form, "picPhoto").Image.Width)
 
             Box(form, "txtBirthday").Text = "1989/04/12"
             CallMethod(form, "txtBirthday_Validated", Box(form, "txtBirthday"), EventArgs.Empty)
@@ -358,6 +375,8 @@ Public Class EmployInputTests
                     grid.Rows(0).Selected = True
                     CallMethod(duty, "dgvDutyHistory_DoubleClick", grid, EventArgs.Empty)
                     Box(duty, "txtDutyName").Text = "営業部長"
+                    grid.ClearSelection()
+                    grid.Rows(1).Selected = True
                     Press(duty, "btnUpdateDutyHistory")
                     grid.Rows(1).Selected = True
                     Press(duty, "btnDeleteDutyHistory")

@@ -176,6 +176,12 @@ Public Class EntryTests
             Ctl(form, "txtTiming").Text = "2012/13"
             Dim shown As Shown = Answering(Sub() Press(form, "btnQualificationEntry"))
             Assert.Equal(New String() {"取得年月の形式が正しくありません"}, shown.Messages.ToArray())
+            ' A stored entry whose month changes twice is still deleted from the database
+            For Each month As String In New String() {"2011/04", "2011/05"}
+                Ctl(form, "txtQualificationName").Text = names(0)
+                Ctl(form, "txtTiming").Text = month
+                Press(form, "btnQualificationEntry")
+            Next
             CallMethod(form, "tsmiAllDelete_Click", Nothing, EventArgs.Empty)
             Assert.Equal(0, list.Items.Count)
             Answering(Sub() Press(form, "btnF12"))
@@ -510,7 +516,7 @@ Public Class EntryTests
             Assert.Equal(id, CDec(New dtApplicantB().GetApplicantData(unset).Tables("dtApplicant").Rows(0)("BriefingID")))
 
             Assert.Equal(New String() {"EntryList"}, Answering(Sub() Press(form, "btnF5")).Forms.ToArray())
-            Answering(Sub() Press(form, "btnF8"))
+            Assert.Equal(New String() {"削除しますか？", "削除しました"}, Answering(Sub() Press(form, "btnF8")).Messages.ToArray())
             Assert.Equal(0, New dtBriefingB().GetBriefingData(id).Rows.Count)
             Assert.Equal(0D, CDec(New dtApplicantB().GetApplicantData(unset).Tables("dtApplicant").Rows(0)("BriefingID")))
         End Using

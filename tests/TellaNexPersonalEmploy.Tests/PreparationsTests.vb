@@ -216,6 +216,13 @@ Public Class PreparationsTests
             Assert.Empty(Items(form, "lstTestDelete"))
             Assert.EndsWith(ControlChars.Back & "Unchanged", Items(form, "lstTestID")(0))
 
+            ' A name that begins another listed name is a test of its own.
+            Call New DataBaseB().Execute("INSERT INTO ""mtTest"" (""TestID"", ""TestName"", ""TestShortName"", ""TestClassID"", ""MarkStandard"") VALUES (@p0, @p1, @p2, 3, '2') ON CONFLICT DO NOTHING", 9001D, "面接二次", "二次")
+            AddTest(form, "面接二次")
+            AddTest(form, "面接")
+            Assert.Equal(New String() {"面接", "面接二次"}, Items(form, "lstTestName").Take(2).ToArray())
+            Assert.StartsWith("3" & ControlChars.Back, Items(form, "lstTestID")(0))
+
             ' Delete all: the test that an examinee sits stays, with its message.
             Dim messagesShown As String() = Messages(Sub() GetField(Of ToolStripMenuItem)(form, "tsmiAllDelete").PerformClick())
             Assert.Equal(New String() {"対象の採用試験には既に受験者が設定されているため削除できません"}, messagesShown)
@@ -239,6 +246,10 @@ Public Class PreparationsTests
             Assert.Equal(New Size(40, 30), map.Image.Size)
             Messages(Sub() Press(form, "btnF12"))
             Assert.Equal(New Size(40, 30), StoredMapSize(id))
+            Answering(Sub() Press(form, "btnReference"), Nothing, Sub(dialog) ChooseFile(dialog, WriteMetafile()))
+            Assert.Equal(New Size(100, 100), map.Image.Size)
+            Messages(Sub() Press(form, "btnF12"))
+            Assert.Equal(New Size(100, 100), StoredMapSize(id))
 
             GetField(Of ToolStripMenuItem)(form, "tsmiClear").PerformClick()
             Assert.Equal(defaultSize, map.Image.Size)

@@ -200,6 +200,7 @@ Public Class ResultsTests
         exam.SetResult(0, 3D, "PassCheck", 1)
         exam.SetResult(2, 1D, "PassCheck", 1)
         exam.Hire(0)
+        Dim other As New Exam(New Decimal() {1D}, "通知別")
         Using form As New EmployResultNotice(StartupLoginMenuTests.AdministratorLogin(), "採用管理メニュー")
             form.Show()
             Dim shown As Shown = Answering(Sub() Key(form, Keys.F9))
@@ -216,6 +217,8 @@ Public Class ResultsTests
             Type(grid, 0, "RowState", True)
             Type(grid, 2, "RowState", True)
             Dim chosen As Decimal() = {exam.Examinees(0), exam.Examinees(2)}
+            ' The letters follow the exam the list was searched with, not the one chosen since.
+            Choose(form, other.ID)
             For Each letter As KeyValuePair(Of Keys, String) In New Dictionary(Of Keys, String) From { _
                     {Keys.F9, "EmployTestNoPass"}, {Keys.F10, "EmployTestPass"}, {Keys.F11, "EmployTestEmploy"}, {Keys.F12, "EmployTestTrust"}}
                 Dim data As DataTable = Nothing

@@ -107,6 +107,13 @@ Public Module TestSupport
         all.OfType(Of Button)().First(Function(b) b Is dialog.AcceptButton).PerformClick()
     End Sub
 
+    ''' <summary>Writes a Windows metafile (placeable WMF, 100 x 100, one rectangle), a type the image dialogs offer; returns its path.</summary>
+    Public Function WriteMetafile() As String
+        Dim file As String = Path.Combine(Path.GetTempPath(), "tellanex-test-" & Guid.NewGuid().ToString("N") & ".wmf")
+        System.IO.File.WriteAllBytes(file, Convert.FromBase64String("183GmgAAAAAAAGQAZACgBQAAAACxUgEACQAAAygAAAABAAcAAAAAAAUAAAALAgAAAAAFAAAADAJkAGQABwAAAPwCAAD/AAAAAAAEAAAALQEAAAcAAAAbBFoAWgAKAAoAAwAAAAAA"))
+        Return file
+    End Function
+
     ''' <summary>What a screen showed while an action ran: message texts, and the types of the other forms it opened.</summary>
     Public Class Shown
         Public ReadOnly Messages As New List(Of String)
