@@ -32,12 +32,12 @@ fi
 # Data folder: app.config is kept once written (the connection dialog edits it); create.sql is
 # run by the program on its first start, which then writes CreateTable.log.
 mkdir -p "$DATA_DIR/Personal/Employ"
-[ -f "$DATA_DIR/app.config" ] || cp 002_TellaNexPersonalEmploy/data/app.config "$DATA_DIR/app.config"
-cp 002_TellaNexPersonalEmploy/data/create.sql "$DATA_DIR/create.sql"
+[ -f "$DATA_DIR/app.config" ] || cp TellaNexPersonalEmploy/data/app.config "$DATA_DIR/app.config"
+cp TellaNexPersonalEmploy/data/create.sql "$DATA_DIR/create.sql"
 chown -R "$RUN_USER" "$DATA_DIR"
 
 # HKLM\SOFTWARE\TellaNex and HKLM\SOFTWARE\TellaNex\Personal\Employ, as Mono keeps them.
-EXE_DIR="$(pwd)/002_TellaNexPersonalEmploy/src/bin/Debug/net48/"
+EXE_DIR="$(pwd)/TellaNexPersonalEmploy/src/bin/Debug/net48/"
 REGISTRY=/etc/mono/registry/LocalMachine/software/tellanex
 write_key() {
     local dir=$1

@@ -20,7 +20,7 @@ Public Module TestSupport
         If s_ready Then Return
         Dim dataDir As String = Path.Combine(Path.GetTempPath(), "tellanex-test-" & Process.GetCurrentProcess().Id.ToString()) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(Path.Combine(dataDir, "Personal", "Employ"))
-        Dim source As String = FindRepositoryFile("002_TellaNexPersonalEmploy", "data")
+        Dim source As String = FindRepositoryFile("TellaNexPersonalEmploy", "data")
         Dim server As New DataBaseB("PostgreSQL", "/var/run/postgresql", String.Empty, String.Empty, String.Empty)
         server.Execute("DROP DATABASE IF EXISTS " & TestDataBaseName)
         server.Execute("CREATE DATABASE " & TestDataBaseName)
