@@ -1,7 +1,7 @@
 Imports TellaNex.Business
 Imports TellaNex.Personal.Employ
 
-''' <summary>Issue 4: exam reception (EmployInput) with other information, examinee search and duty history.</summary>
+''' <summary>Exam reception (EmployInput) with other information, examinee search and duty history.</summary>
 Public Class EmployInputTests
 
     Private Const MenuTitle As String = "採用管理メニュー"

@@ -3,7 +3,7 @@ Imports TellaNex.Common
 Imports TellaNex.Personal.Employ
 Imports Smart.Common.ClassLibrary
 
-''' <summary>Issue 3: entry reception, entry list, entry search and company briefings.</summary>
+''' <summary>Entry reception, entry list, entry search and company briefings.</summary>
 Public Class EntryTests
 
     Private Const MenuTitle As String = "採用管理メニュー"

@@ -3,7 +3,7 @@ Imports System.IO
 Imports TellaNex.Business
 Imports TellaNex.Personal.Employ
 
-''' <summary>Issue 5: exam preparation (採用試験準備) and examinee assignment (受験者指定).</summary>
+''' <summary>Exam preparation (採用試験準備) and examinee assignment (受験者指定).</summary>
 Public Class PreparationsTests
 
     Public Sub New()

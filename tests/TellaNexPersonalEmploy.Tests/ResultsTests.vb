@@ -1,7 +1,7 @@
 Imports TellaNex.Business
 Imports TellaNex.Personal.Employ
 
-''' <summary>Issue 6: exam results, pass/hire judgment and result letters.</summary>
+''' <summary>Exam results, pass/hire judgment and result letters.</summary>
 Public Class ResultsTests
 
     Public Sub New()

@@ -4,7 +4,7 @@ Imports TellaNex.Common
 Imports TellaNex.Define.StructureDefine
 Imports TellaNex.Personal.Employ
 
-''' <summary>Issue 2: start, login, notice, menu, operators, password change and the menu's framework screens.</summary>
+''' <summary>Start, login, notice, menu, operators, password change and the menu's framework screens.</summary>
 Public Class StartupLoginMenuTests
 
     Public Sub New()
