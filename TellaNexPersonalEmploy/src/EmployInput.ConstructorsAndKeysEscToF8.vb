@@ -55,7 +55,7 @@ Partial Public Class EmployInput
         ' Any failure during load is shown as a message and the form stays open.
         Try
             '  ふりがな変換オブジェクトの生成 ***20140804　テスト（官報）修正　
-            kanaLaseName = New FuriganaConvert(txtFamilyName)
+            kanaFamilyName = New FuriganaConvert(txtFamilyName)
             ' One converter per name field. They are created here because the text boxes exist
             ' only after InitializeComponent.
             kanaFirstName = New FuriganaConvert(txtFirstName)

@@ -344,7 +344,7 @@ Partial Public Class EmployInput
     ''' Declared WithEvents so the Converted handlers below attach whenever these fields are
     ''' assigned.
     ''' </summary>
-    Private WithEvents kanaLaseName As FuriganaConvert
+    Private WithEvents kanaFamilyName As FuriganaConvert
     Private WithEvents kanaFirstName As FuriganaConvert
 #End Region
 
@@ -409,7 +409,7 @@ Partial Public Class EmployInput
     ''' <param name="sender">呼び出し元のオブジェクト</param>
     ''' <param name="e">イベント引数</param>
     ''' <remarks></remarks>
-    Private Sub kanaLaseName_Converted(ByVal sender As Object, ByVal e As ConvertedEventArgs) Handles kanaLaseName.Converted
+    Private Sub kanaLaseName_Converted(ByVal sender As Object, ByVal e As ConvertedEventArgs) Handles kanaFamilyName.Converted
         ' Only readings that pass IsNarrow are used. The widened text is appended, not assigned,
         ' so the reading grows with each Converted event.
         If CheckUtility.IsNarrow(e.FuriganaString) Then
@@ -680,7 +680,7 @@ Partial Public Class EmployInput
     ''' <remarks></remarks>
     Private Sub btnUpdateExamineeCompanyHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateExamineeCompanyHistory.Click
         Dim compayHistoryItem As String = String.Empty
-        Dim compayHistory As String = String.Empty
+        Dim companyHistory As String = String.Empty
         Dim index As Integer = -1
 
         Try
@@ -699,22 +699,22 @@ Partial Public Class EmployInput
                         End If
                     Next
                     ' Same Chr(8)-separated layout as the school history lines.
-                    compayHistory = String.Format("{0} {1}{2} {1}{3}", compayHistoryItem, Chr(8), Me.txtTimingC.Text, Me.cboCompanyHistoryClass.Text)
+                    companyHistory = String.Format("{0} {1}{2} {1}{3}", compayHistoryItem, Chr(8), Me.txtTimingC.Text, Me.cboCompanyHistoryClass.Text)
                     compayHistoryItem = Me.txtCompanyName.Text.Trim
 
                     '職歴既存チェック・・・既存の場合、一覧のトップに移動
                     If -1 < index Then
                         ' An identical line stays in place; a changed timing moves the entry to
                         ' the top.
-                        If Me.lstExamineeCompanyHistory.Items(index).Equals(compayHistory) = False Then
+                        If Me.lstExamineeCompanyHistory.Items(index).Equals(companyHistory) = False Then
                             Me.lstExamineeCompanyHistory.Items.RemoveAt(index)
                             ' lstCompanyName is kept index-aligned with the company history list.
                             Me.lstCompanyName.Items.RemoveAt(index)
-                            Me.lstExamineeCompanyHistory.Items.Insert(0, compayHistory)
+                            Me.lstExamineeCompanyHistory.Items.Insert(0, companyHistory)
                             Me.lstCompanyName.Items.Insert(0, Me.txtCompanyName.Text.Trim)
                         End If
                     Else
-                        Me.lstExamineeCompanyHistory.Items.Insert(0, compayHistory)
+                        Me.lstExamineeCompanyHistory.Items.Insert(0, companyHistory)
                         Me.lstCompanyName.Items.Insert(0, Me.txtCompanyName.Text.Trim)
                     End If
                     Me.txtCompanyName.Clear()

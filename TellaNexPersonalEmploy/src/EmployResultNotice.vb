@@ -200,16 +200,16 @@ Public Class EmployResultNotice
     ''' <param name="e">イベント情報</param>
     ''' <remarks></remarks>
     Private Sub btnF1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnF1.Click
-        Dim encstr As String = Nothing
+        Dim loginInfo As String = Nothing
         Try
             'ログイン情報を暗号化する 
-            encstr = Common.Classes.EncryptLoginInfo(Me.m_loginInfo)
+            loginInfo = Common.Classes.EncryptLoginInfo(Me.m_loginInfo)
 
             ' The form is hidden while the request form is open, and Finally shows it again even
             ' if that form fails to open. The login info is encrypted again because RequestInput
             ' takes it in the same encrypted form as this constructor.
             Me.Hide()
-            Using RequestInputForm As New Common.Forms.RequestInput(encstr, Me.FormTitle)
+            Using RequestInputForm As New Common.Forms.RequestInput(loginInfo, Me.FormTitle)
                 RequestInputForm.ShowDialog()
             End Using
 

@@ -82,7 +82,7 @@ Partial Public Class EntryInput
 
         Try
             ' FuriganaConvert インスタンス生成
-            kanaLaseName = New FuriganaConvert(txtFamilyName)
+            kanaFamilyName = New FuriganaConvert(txtFamilyName)
             kanaFirstName = New FuriganaConvert(txtFirstName)
 
             SetToolTip()
@@ -362,7 +362,7 @@ Partial Public Class EntryInput
     Private Sub btnF8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF8.Click
 
         'ワーニング対策
-        Dim resDiagrecut As DialogResult = DialogResult.OK
+        Dim answer As DialogResult = DialogResult.OK
 
         Try
 
@@ -371,10 +371,10 @@ Partial Public Class EntryInput
             If m_editMode <> DataRowState.Added Then
                 '確認
                 If "削除しますか？" <> String.Empty Then
-                    resDiagrecut = ShowQuestionMessage("削除しますか？", Me.FormTitle)
+                    answer = ShowQuestionMessage("削除しますか？", Me.FormTitle)
                 End If
                 ' The result starts as OK, so if no question is shown, the delete goes ahead.
-                If resDiagrecut = DialogResult.OK Then
+                If answer = DialogResult.OK Then
                     '削除処理
                     DeleteApplicationData()
                     If "" <> String.Empty Then
@@ -390,7 +390,7 @@ Partial Public Class EntryInput
             ShowExclamationMessage(ex.Message, Me.FormTitle)
 
         Finally
-            resDiagrecut = DialogResult.None
+            answer = DialogResult.None
         End Try
 
     End Sub
@@ -476,17 +476,17 @@ Partial Public Class EntryInput
     Private Sub btnF11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF11.Click
 
         'ワーニング対策
-        Dim resDiagrecut As DialogResult = DialogResult.OK
+        Dim answer As DialogResult = DialogResult.OK
 
         Try
 
             '確認
             If "" <> String.Empty Then
-                resDiagrecut = ShowQuestionMessage("", Me.FormTitle)
+                answer = ShowQuestionMessage("", Me.FormTitle)
             End If
             ' If the check throws, the update is skipped, the form stays open, and the message
             ' is shown.
-            If resDiagrecut = DialogResult.OK Then
+            If answer = DialogResult.OK Then
 
                 '変更チェック
                 CheckBeforeEntry()
@@ -507,7 +507,7 @@ Partial Public Class EntryInput
             ShowExclamationMessage(ex.Message, Me.FormTitle)
 
         Finally
-            resDiagrecut = DialogResult.None
+            answer = DialogResult.None
         End Try
 
     End Sub
@@ -521,17 +521,17 @@ Partial Public Class EntryInput
     Private Sub btnF12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF12.Click
 
         'ワーニング対策
-        Dim resDiagrecut As DialogResult = DialogResult.OK
+        Dim answer As DialogResult = DialogResult.OK
 
         Try
 
             '確認
             If "" <> String.Empty Then
-                resDiagrecut = ShowQuestionMessage("", Me.FormTitle)
+                answer = ShowQuestionMessage("", Me.FormTitle)
             End If
 
             ' Same save as F11, except the form stays open afterwards for further entry.
-            If resDiagrecut = DialogResult.OK Then
+            If answer = DialogResult.OK Then
 
                 '変更チェック
                 CheckBeforeEntry()
@@ -550,7 +550,7 @@ Partial Public Class EntryInput
             ShowExclamationMessage(ex.Message, Me.FormTitle)
 
         Finally
-            resDiagrecut = DialogResult.None
+            answer = DialogResult.None
         End Try
 
     End Sub
@@ -784,7 +784,7 @@ Partial Public Class EntryInput
     ''' <remarks> 
     ''' フリガナ変換クラスのインスタンス
     ''' </remarks>
-    Private WithEvents kanaLaseName As FuriganaConvert
+    Private WithEvents kanaFamilyName As FuriganaConvert
 
     ''' <summary>
     ''' frKanaConvert
@@ -880,7 +880,7 @@ Partial Public Class EntryInput
     ''' フリガナに変換する
     ''' </remarks>
     Private Sub kanaLaseName_Converted(ByVal sender As Object, ByVal e As Smart.Common.ClassLibrary.ConvertedEventArgs) _
-        Handles kanaLaseName.Converted
+        Handles kanaFamilyName.Converted
         'ひらがなが入った時だけ、カナに置き換えたものを与える
         If CheckUtility.IsNarrow(e.FuriganaString) = True Then
             ' The reading is appended, not replaced, so it builds up as each part of the name

@@ -232,7 +232,6 @@ Public Class ExamineeDutyHistory
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub dgvDutyHistory_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvDutyHistory.DoubleClick
-        Dim addr As DataRow = Nothing
         Try
             ' MultiSelect is off, so at most one row is selected.
             If 0 < dgvDutyHistory.SelectedRows.Count Then
@@ -265,7 +264,7 @@ Public Class ExamineeDutyHistory
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btnUpdateDutyHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpdateDutyHistory.Click
-        Dim addr As DataRow = Nothing
+        Dim dutyHistoryRow As DataRow = Nothing
         Dim l_dutyHistoryID As Decimal
         Try
             ' A failed check ends this handler in the Catch below, before any row is created or
@@ -276,7 +275,7 @@ Public Class ExamineeDutyHistory
                 ' the numbering, and the counter is never lowered by deletes.
                 m_newDutyHistoryID += 1
                 Dim dt As DataTable = DirectCast(dgvDutyHistory.DataSource, DataTable)
-                addr = dt.NewRow
+                dutyHistoryRow = dt.NewRow
                 l_dutyHistoryID = m_newDutyHistoryID
             ElseIf m_editMode = DataRowState.Modified Then
                 ' Modified mode writes into the row whose ID the double-click loaded, whichever
@@ -284,11 +283,11 @@ Public Class ExamineeDutyHistory
                 ' An empty or non-numeric hidden ID makes this conversion throw.
                 l_dutyHistoryID = CType(txtDutyHistoryID.Text, Decimal)
                 Dim dt As DataTable = DirectCast(dgvDutyHistory.DataSource, DataTable)
-                addr = dt.Select("DutyHistoryID = " & l_dutyHistoryID.ToString(System.Globalization.CultureInfo.InvariantCulture))(0)
+                dutyHistoryRow = dt.Select("DutyHistoryID = " & l_dutyHistoryID.ToString(System.Globalization.CultureInfo.InvariantCulture))(0)
             End If
             ' Writing to the DataRow directly is not blocked by the view's AllowEdit = False. That
             ' setting only stops editing through the grid.
-            With addr
+            With dutyHistoryRow
                 ' The examinee number comes from the label filled by SetExamineeInfo. If no
                 ' examinee row was loaded, the label is empty and this conversion throws.
                 .Item("ExamineeNO") = CType(lblExamineeNo.Text, Decimal)
@@ -308,7 +307,7 @@ Public Class ExamineeDutyHistory
             ' therefore leaves no half-filled row in the table.
             If m_editMode = DataRowState.Added Then
                 Dim dt As DataTable = DirectCast(dgvDutyHistory.DataSource, DataTable)
-                dt.Rows.Add(addr)
+                dt.Rows.Add(dutyHistoryRow)
             End If
             ' Resets the inputs and returns to Added mode through F3, with the same PerformClick
             ' condition.
@@ -316,7 +315,7 @@ Public Class ExamineeDutyHistory
         Catch ex As Exception
             ShowExclamationMessage(ex.Message, Me.FormTitle, 100)
         Finally
-            addr = Nothing
+            dutyHistoryRow = Nothing
         End Try
     End Sub
     ''' <summary>

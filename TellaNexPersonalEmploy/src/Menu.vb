@@ -166,8 +166,8 @@ Public Class Menu
             Me.Hide()
 
             '要望入力フォーム表示
-            Using from As New RequestInput(loginInfo, FormTitle)
-                from.ShowDialog()
+            Using form As New RequestInput(loginInfo, FormTitle)
+                form.ShowDialog()
             End Using
 
         Catch ex As Exception
@@ -212,8 +212,8 @@ Public Class Menu
             Me.Hide()
 
             '環境設定フォーム表示
-            Using from As New Forms.Environment(loginInfo)
-                from.ShowDialog()
+            Using form As New Forms.Environment(loginInfo)
+                form.ShowDialog()
             End Using
 
         Catch ex As Exception
@@ -274,8 +274,8 @@ Public Class Menu
             Me.Hide()
 
             'パスワード変更フォーム表示
-            Using from As New PasswordChange(loginInfo)
-                from.ShowDialog()
+            Using form As New PasswordChange(loginInfo)
+                form.ShowDialog()
             End Using
 
         Catch ex As Exception
@@ -302,8 +302,8 @@ Public Class Menu
             Me.Hide()
 
             '郵便番号・住所取り込みフォーム表示
-            Using from As New Forms.ZipFileImport(loginInfo)
-                from.ShowDialog()
+            Using form As New Forms.ZipFileImport(loginInfo)
+                form.ShowDialog()
             End Using
 
         Catch ex As Exception
