@@ -107,40 +107,40 @@ Partial Public Class EmployInput
                 .Item("EntryOperatorID") = lblEntryOperatorID.Text
 
                 '姓
-                .Item("FamilyName") = CType(txtFamilyName, TextBox).Text
+                .Item("FamilyName") = txtFamilyName.Text
 
                 '名
-                .Item("FirstName") = CType(txtFirstName, TextBox).Text
+                .Item("FirstName") = txtFirstName.Text
 
                 'ふりがな姓
-                .Item("FamilyNameKana") = CType(txtFamilyNameKana, TextBox).Text
+                .Item("FamilyNameKana") = txtFamilyNameKana.Text
 
                 '　　名
-                .Item("FirstNameKana") = CType(txtFirstNameKana, TextBox).Text
+                .Item("FirstNameKana") = txtFirstNameKana.Text
 
                 '性別
                 .Item("Sex") = sex
 
                 '生年月日
-                .Item("Birthday") = CType(txtBirthday, MaskedTextBox).Text.Replace("/", String.Empty)
+                .Item("Birthday") = txtBirthday.Text.Replace("/", String.Empty)
 
                 '紹介者
-                .Item("Introducer") = CType(txtIntroducer, TextBox).Text
+                .Item("Introducer") = txtIntroducer.Text
 
                 '携帯
-                .Item("Portablephone") = CType(txtPortablephone, TextBox).Text
+                .Item("Portablephone") = txtPortablephone.Text
 
                 '発送区分
                 .Item("NoticeClass") = noticeClass
 
                 'PC Mailアドレス 
-                .Item("MailAddress") = CType(txtMailAddress, TextBox).Text
+                .Item("MailAddress") = txtMailAddress.Text
 
                 '携帯Mailアドレス
-                .Item("PortableMailAddress") = CType(txtPortableMailAddress, TextBox).Text
+                .Item("PortableMailAddress") = txtPortableMailAddress.Text
 
                 '扶養家族数
-                .Item("DependentCount") = CType(txtDependentCount, MaskedTextBox).Text
+                .Item("DependentCount") = txtDependentCount.Text
 
                 '配偶者有無
                 .Item("MarriedCheck") = marriedCheck
@@ -149,19 +149,19 @@ Partial Public Class EmployInput
                 .Item("DependentCheck") = dependentCheck
 
                 '志望動機
-                .Item("Ambition") = CType(txtAmbition, TextBox).Text
+                .Item("Ambition") = txtAmbition.Text
 
                 '趣味
-                .Item("Hobby") = CType(txtHobby, TextBox).Text
+                .Item("Hobby") = txtHobby.Text
 
                 '希望勤務地
-                .Item("RequestDutyPlace") = CType(txtRequestDutyPlace, TextBox).Text
+                .Item("RequestDutyPlace") = txtRequestDutyPlace.Text
 
                 '希望その他
-                .Item("RequestOther") = CType(txtRequestOther, TextBox).Text
+                .Item("RequestOther") = txtRequestOther.Text
 
                 '重要な連絡等
-                .Item("ImportantNotice") = CType(txtImportantNotice, TextBox).Text
+                .Item("ImportantNotice") = txtImportantNotice.Text
 
                 '顔写真
                 .Item("Photo") = photoBytes
@@ -221,7 +221,7 @@ Partial Public Class EmployInput
                 ' Each entry holds the ID, timing, name and row state joined by Chr(8), in the
                 ' order SetExamineeQualificationInfo writes them. A name containing Chr(8) would
                 ' shift the fields.
-                work = CType(lstQualificationID.Items(index).ToString().Split(Chr(8)), String())
+                work = lstQualificationID.Items(index).ToString().Split(Chr(8))
                 ' The fourth field must be a DataRowState name such as "Added" or "Modified", or
                 ' Enum.Parse throws. Entries in any other state are skipped below.
                 rowState = CType([Enum].Parse(GetType(System.Data.DataRowState), work(3)), DataRowState)
@@ -253,7 +253,7 @@ Partial Public Class EmployInput
 
                 ' These entries use the same four Chr(8) fields and are added whatever their
                 ' state.
-                work = CType(lstQualificationDelete.Items(index).ToString().Split(Chr(8)), String())
+                work = lstQualificationDelete.Items(index).ToString().Split(Chr(8))
 
                 dr = m_examineeData.Tables("dtExamineeQualification").NewRow()
 
@@ -306,14 +306,14 @@ Partial Public Class EmployInput
                 ' AddressClass 1 is the home address and 2 the alternate one.
                 .Item("AddressClass") = CStr(1)
                 ' A partly typed postal code is stored as empty; only a completed mask is kept.
-                .Item("ZipCode") = IIf(CType(txtZipCodeP, MaskedTextBox).MaskCompleted, _
-                                       CType(txtZipCodeP, MaskedTextBox).Text, String.Empty)
+                .Item("ZipCode") = IIf(txtZipCodeP.MaskCompleted, _
+                                       txtZipCodeP.Text, String.Empty)
 
-                .Item("Prefecture") = CType(txtPrefectureP, TextBox).Text
-                .Item("City") = CType(txtCityP, TextBox).Text
-                .Item("AddressNO") = CType(txtAddressNOP, TextBox).Text
-                .Item("AddressOther") = CType(txtAddressOtherP, TextBox).Text
-                .Item("Telephone") = CType(txtTelephoneP, TextBox).Text
+                .Item("Prefecture") = txtPrefectureP.Text
+                .Item("City") = txtCityP.Text
+                .Item("AddressNO") = txtAddressNOP.Text
+                .Item("AddressOther") = txtAddressOtherP.Text
+                .Item("Telephone") = txtTelephoneP.Text
                 .Item("RowState") = m_editMode.ToString()
 
             End With
@@ -328,14 +328,14 @@ Partial Public Class EmployInput
 
                 .Item("ExamineeNO") = lblExamineeNo.Text
                 .Item("AddressClass") = CStr(2)
-                .Item("ZipCode") = IIf(CType(txtZipCodeC, MaskedTextBox).MaskCompleted, _
-                                       CType(txtZipCodeC, MaskedTextBox).Text, String.Empty)
+                .Item("ZipCode") = IIf(txtZipCodeC.MaskCompleted, _
+                                       txtZipCodeC.Text, String.Empty)
 
-                .Item("Prefecture") = CType(txtPrefectureC, TextBox).Text
-                .Item("City") = CType(txtCityC, TextBox).Text
-                .Item("AddressNO") = CType(txtAddressNOC, TextBox).Text
-                .Item("AddressOther") = CType(txtAddressOtherC, TextBox).Text
-                .Item("Telephone") = CType(txtTelephoneC, TextBox).Text
+                .Item("Prefecture") = txtPrefectureC.Text
+                .Item("City") = txtCityC.Text
+                .Item("AddressNO") = txtAddressNOC.Text
+                .Item("AddressOther") = txtAddressOtherC.Text
+                .Item("Telephone") = txtTelephoneC.Text
                 .Item("RowState") = m_editMode.ToString()
 
             End With
@@ -368,7 +368,7 @@ Partial Public Class EmployInput
 
             For index = 0 To lstExamineeSchoolHistory.Items.Count - 1
 
-                work = CType(lstExamineeSchoolHistory.Items(index).ToString().Split(Chr(8)), String())
+                work = lstExamineeSchoolHistory.Items(index).ToString().Split(Chr(8))
 
                 dr = m_examineeData.Tables("dtExamineeSchoolHistory").NewRow()
 
@@ -427,7 +427,7 @@ Partial Public Class EmployInput
                 ''   値渡したが表示させない
                 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-                work = CType(lstExamineeCompanyHistory.Items(index).ToString().Split(Chr(8)), String())
+                work = lstExamineeCompanyHistory.Items(index).ToString().Split(Chr(8))
 
 
                 dr = m_examineeData.Tables("dtExamineeCompanyHistory").NewRow()
@@ -734,24 +734,24 @@ Partial Public Class EmployInput
                 '応募者住所現住所
 
                 dr = dt.Rows(0)
-                CType(txtZipCodeP, MaskedTextBox).Text = dr("ZipCode").ToString()
-                CType(txtPrefectureP, TextBox).Text = dr("Prefecture").ToString()
-                CType(txtCityP, TextBox).Text = dr("City").ToString()
-                CType(txtAddressNOP, TextBox).Text = dr("AddressNO").ToString()
-                CType(txtAddressOtherP, TextBox).Text = dr("AddressOther").ToString()
-                CType(txtTelephoneP, TextBox).Text = dr("Telephone").ToString()
+                txtZipCodeP.Text = dr("ZipCode").ToString()
+                txtPrefectureP.Text = dr("Prefecture").ToString()
+                txtCityP.Text = dr("City").ToString()
+                txtAddressNOP.Text = dr("AddressNO").ToString()
+                txtAddressOtherP.Text = dr("AddressOther").ToString()
+                txtTelephoneP.Text = dr("Telephone").ToString()
 
                 'データが複数あるならその次を調べる
                 If dt.Rows.Count > 1 Then
 
                     '応募者住所携帯先住所
                     dr = dt.Rows(1)
-                    CType(txtZipCodeC, MaskedTextBox).Text = dr("ZipCode").ToString()
-                    CType(txtPrefectureC, TextBox).Text = dr("Prefecture").ToString()
-                    CType(txtCityC, TextBox).Text = dr("City").ToString()
-                    CType(txtAddressNOC, TextBox).Text = dr("AddressNO").ToString()
-                    CType(txtAddressOtherC, TextBox).Text = dr("AddressOther").ToString()
-                    CType(txtTelephoneC, TextBox).Text = dr("Telephone").ToString()
+                    txtZipCodeC.Text = dr("ZipCode").ToString()
+                    txtPrefectureC.Text = dr("Prefecture").ToString()
+                    txtCityC.Text = dr("City").ToString()
+                    txtAddressNOC.Text = dr("AddressNO").ToString()
+                    txtAddressOtherC.Text = dr("AddressOther").ToString()
+                    txtTelephoneC.Text = dr("Telephone").ToString()
 
                 End If
 
