@@ -323,10 +323,10 @@ Partial Public Class EmployInput
                 If strName <> String.Empty OrElse strTiming <> String.Empty Then
 
                     '一覧の表示
-                    Me.lstExamineeQualification.Items.Add(String.Format("{0} {1}{2}", strName, Chr(Keys.Back), strTiming))
+                    Me.lstExamineeQualification.Items.Add(String.Format("{0} {1}{2}", strName, ControlChars.Back, strTiming))
 
                     '内部テーブル登録ID一覧の登録
-                    Me.lstQualificationID.Items.Add(String.Format("{1}{0}{2}{0}{3}{0}{4}", Chr(Keys.Back), _
+                    Me.lstQualificationID.Items.Add(String.Format("{1}{0}{2}{0}{3}{0}{4}", ControlChars.Back, _
                                                                     id, _
                                                                     strTiming, _
                                                                     strName.Trim, _

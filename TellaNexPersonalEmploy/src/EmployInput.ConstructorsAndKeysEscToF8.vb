@@ -196,9 +196,9 @@ Partial Public Class EmployInput
                     ' row state. Marking it Added makes each entry count as new under the copied
                     ' record. An item with fewer than four fields throws here, and the message is
                     ' shown below.
-                    strArray = lstQualificationID.Items(i).ToString().Split(Chr(8))
+                    strArray = lstQualificationID.Items(i).ToString().Split(ControlChars.Back)
                     strArray(3) = DataRowState.Added.ToString()
-                    lstQualificationID.Items(i) = Join(strArray, Chr(8))
+                    lstQualificationID.Items(i) = Join(strArray, ControlChars.Back)
                 Next
 
             End If

@@ -32,7 +32,7 @@ Partial Public Class EmployInput
             ItemsTmp = Me.lstExamineeCompanyHistory.Items(Me.lstExamineeCompanyHistory.SelectedIndex).ToString
             ' A company history entry is "name ChrW(8) timing ChrW(8) class". A malformed item
             ' throws IndexOutOfRange, which is shown as a message.
-            ItemsSplit = ItemsTmp.Split(ChrW(8))
+            ItemsSplit = ItemsTmp.Split(ControlChars.Back)
             Me.txtCompanyName.Text = ItemsSplit(0).Trim
             Me.txtTimingC.Text = ItemsSplit(1).Trim
             Me.cboCompanyHistoryClass.Text = ItemsSplit(2).Trim
@@ -90,7 +90,7 @@ Partial Public Class EmployInput
                     Next
 
                     '資格の格納
-                    prmListData = String.Format("{0} {1}{2}", prmListData, ChrW(8), Me.txtTimingQ.Text)
+                    prmListData = String.Format("{0} {1}{2}", prmListData, ControlChars.Back, Me.txtTimingQ.Text)
 
                     '入力された資格名を保存
                     Work_QualificationName = Me.txtQualificationName.Text.Trim
@@ -103,7 +103,7 @@ Partial Public Class EmployInput
                         End If
 
                         '資格IDを取得する
-                        tmpQualificationID = Me.lstQualificationID.Items(tmpExamineeQualificationIndex).ToString.Split(ChrW(8))
+                        tmpQualificationID = Me.lstQualificationID.Items(tmpExamineeQualificationIndex).ToString.Split(ControlChars.Back)
                         ' The first field of the ID record is the qualification ID.
                         prmLastNumber = CDec(tmpQualificationID(0))
                     Else
@@ -127,12 +127,12 @@ Partial Public Class EmployInput
                     Work_Timing = Me.txtTimingQ.Text.Replace("/", String.Empty)
 
                     'データを編集(NEW)
-                    prmListData = String.Format("{1}{0}{2}{0}{3}", ChrW(8), prmLastNumber, Work_Timing, Work_QualificationName)
+                    prmListData = String.Format("{1}{0}{2}{0}{3}", ControlChars.Back, prmLastNumber, Work_Timing, Work_QualificationName)
 
                     '資格情報の取得
                     If tmpExamineeQualificationIndex > -1 Then
                         '情報の再取得
-                        tmpQualificationID = Me.lstQualificationID.Items(tmpExamineeQualificationIndex).ToString.Split(ChrW(8))
+                        tmpQualificationID = Me.lstQualificationID.Items(tmpExamineeQualificationIndex).ToString.Split(ControlChars.Back)
 
                         '日付の判断/日付が一緒の場合は保持している状態に設定
                         Select Case CType([Enum].Parse(GetType(DataRowState), tmpQualificationID(3)), DataRowState)
@@ -141,9 +141,9 @@ Partial Public Class EmployInput
                             Case DataRowState.Added
                                 '追加状態に設定
                                 'データを編集
-                                prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Added.ToString)
+                                prmListData = String.Format("{1}{0}{2}", ControlChars.Back, prmListData, DataRowState.Added.ToString)
                             Case DataRowState.Modified
-                                prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Modified.ToString)
+                                prmListData = String.Format("{1}{0}{2}", ControlChars.Back, prmListData, DataRowState.Modified.ToString)
                             ' A saved entry becomes Modified only when the month changed.
                             ' Re-entering the same month keeps it Unchanged so that nothing is
                             ' written.
@@ -151,16 +151,16 @@ Partial Public Class EmployInput
                                 '取得日付が一緒でない場合、状態を修正に切り替える
                                 If Work_Timing.Equals(tmpQualificationID(1)) = False Then
                                     'データを編集
-                                    prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Modified.ToString)
+                                    prmListData = String.Format("{1}{0}{2}", ControlChars.Back, prmListData, DataRowState.Modified.ToString)
                                 Else
                                     'データを編集
-                                    prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Unchanged.ToString)
+                                    prmListData = String.Format("{1}{0}{2}", ControlChars.Back, prmListData, DataRowState.Unchanged.ToString)
                                 End If
                         End Select
 
                         '資格情報を指定のインデックスより削除して先頭に追加
                         ' The updated ID record goes to the same position as its display entry.
-                        If Me.lstExamineeQualification.Items(tmpExamineeQualificationIndex).Equals(String.Format("{0} {1}{2}", PadRight(Work_QualificationName, 40, " "c), ChrW(8), Me.txtTimingQ.Text)) Then
+                        If Me.lstExamineeQualification.Items(tmpExamineeQualificationIndex).Equals(String.Format("{0} {1}{2}", PadRight(Work_QualificationName, 40, " "c), ControlChars.Back, Me.txtTimingQ.Text)) Then
                             Me.lstQualificationID.Items(tmpExamineeQualificationIndex) = prmListData
                         Else
                             Me.lstQualificationID.Items.RemoveAt(tmpExamineeQualificationIndex)
@@ -168,18 +168,18 @@ Partial Public Class EmployInput
                         End If
                     Else
                         'データを編集
-                        prmListData = String.Format("{1}{0}{2}", ChrW(8), prmListData, DataRowState.Added.ToString)
+                        prmListData = String.Format("{1}{0}{2}", ControlChars.Back, prmListData, DataRowState.Added.ToString)
                         '削除データリストの中に現在追加しようとしているデータが
                         '有るかどうかを確認
                         For j = 0 To Me.lstQualificationDelete.Items.Count - 1
-                            tmpQualificationID = Me.lstQualificationDelete.Items(j).ToString.Split(ChrW(8))
+                            tmpQualificationID = Me.lstQualificationDelete.Items(j).ToString.Split(ControlChars.Back)
                             If tmpQualificationID(2).Equals(Work_QualificationName) = True Then
                                 'あった場合は削除データリストから外し、状態を修正に変更する
                                 prmLastNumber = CDec(tmpQualificationID(0))
                                 ' The item is removed and the loop is left at once, so the shifted
                                 ' indices are never read.
                                 Me.lstQualificationDelete.Items.RemoveAt(j)
-                                tmpQualificationID = prmListData.Split(ChrW(8))
+                                tmpQualificationID = prmListData.Split(ControlChars.Back)
                                 tmpQualificationID(3) = DataRowState.Modified.ToString
                                 ' vbBack is the same ChrW(8) separator, so the joined string
                                 ' parses like the others.
@@ -226,7 +226,7 @@ Partial Public Class EmployInput
                 Me.lstExamineeQualification.Items.RemoveAt(tmpSelectedIndex)
 
                 'リスト"lstQualificationID"を基に削除する。
-                tmpExamineeQualificationState = Me.lstQualificationID.Items(tmpSelectedIndex).ToString.Split(ChrW(8))
+                tmpExamineeQualificationState = Me.lstQualificationID.Items(tmpSelectedIndex).ToString.Split(ControlChars.Back)
 
                 '状態に合わせる
                 Select Case CType([Enum].Parse(GetType(DataRowState), tmpExamineeQualificationState(3)), DataRowState)
@@ -314,7 +314,7 @@ Partial Public Class EmployInput
             tmpExamineeQualificationInfo = Me.lstExamineeQualification.Items(Me.lstExamineeQualification.SelectedIndex).ToString
             ' The name is trimmed to remove the 40-character padding added when the entry was
             ' stored.
-            tmpExamineeQualificationInfoSplit = tmpExamineeQualificationInfo.Split(ChrW(8))
+            tmpExamineeQualificationInfoSplit = tmpExamineeQualificationInfo.Split(ControlChars.Back)
             Me.txtQualificationName.Text = tmpExamineeQualificationInfoSplit(0).Trim
             Me.txtTimingQ.Text = tmpExamineeQualificationInfoSplit(1).Trim
         Catch ex As Exception

@@ -541,7 +541,7 @@ Partial Public Class EmployInput
                     ' Line layout is padded name, space, Chr(8), timing, space, Chr(8), class. The
                     ' edit handler splits on Chr(8) and trims, so the three parts must keep this
                     ' order and separator.
-                    schoolHistory = String.Format("{0} {1}{2} {1}{3}", schoolHistoryItem, Chr(8), Me.txtTimingS.Text, Me.cboSchoolHistoryClass.Text)
+                    schoolHistory = String.Format("{0} {1}{2} {1}{3}", schoolHistoryItem, ControlChars.Back, Me.txtTimingS.Text, Me.cboSchoolHistoryClass.Text)
                     schoolHistoryItem = Me.txtSchoolName.Text.Trim
 
                     '学歴既存チェック・・・既存の場合、一覧のトップに移動
@@ -636,7 +636,7 @@ Partial Public Class EmployInput
             '学校名称
             '取得年月（年・月）
             '区分
-            schoolHistorys = schoolHistory.Split(CChar(Chr(8)))
+            schoolHistorys = schoolHistory.Split(CChar(ControlChars.Back))
             ' Trim drops the 40-character padding and the space before each Chr(8).
             Me.txtSchoolName.Text = schoolHistorys(0).Trim
             Me.txtTimingS.Text = schoolHistorys(1).Trim
@@ -699,7 +699,7 @@ Partial Public Class EmployInput
                         End If
                     Next
                     ' Same Chr(8)-separated layout as the school history lines.
-                    companyHistory = String.Format("{0} {1}{2} {1}{3}", compayHistoryItem, Chr(8), Me.txtTimingC.Text, Me.cboCompanyHistoryClass.Text)
+                    companyHistory = String.Format("{0} {1}{2} {1}{3}", compayHistoryItem, ControlChars.Back, Me.txtTimingC.Text, Me.cboCompanyHistoryClass.Text)
                     compayHistoryItem = Me.txtCompanyName.Text.Trim
 
                     '職歴既存チェック・・・既存の場合、一覧のトップに移動

@@ -221,7 +221,7 @@ Partial Public Class EmployInput
                 ' Each entry holds the ID, timing, name and row state joined by Chr(8), in the
                 ' order SetExamineeQualificationInfo writes them. A name containing Chr(8) would
                 ' shift the fields.
-                work = lstQualificationID.Items(index).ToString().Split(Chr(8))
+                work = lstQualificationID.Items(index).ToString().Split(ControlChars.Back)
                 ' The fourth field must be a DataRowState name such as "Added" or "Modified", or
                 ' Enum.Parse throws. Entries in any other state are skipped below.
                 rowState = CType([Enum].Parse(GetType(System.Data.DataRowState), work(3)), DataRowState)
@@ -253,7 +253,7 @@ Partial Public Class EmployInput
 
                 ' These entries use the same four Chr(8) fields and are added whatever their
                 ' state.
-                work = lstQualificationDelete.Items(index).ToString().Split(Chr(8))
+                work = lstQualificationDelete.Items(index).ToString().Split(ControlChars.Back)
 
                 dr = m_examineeData.Tables("dtExamineeQualification").NewRow()
 
@@ -368,7 +368,7 @@ Partial Public Class EmployInput
 
             For index = 0 To lstExamineeSchoolHistory.Items.Count - 1
 
-                work = lstExamineeSchoolHistory.Items(index).ToString().Split(Chr(8))
+                work = lstExamineeSchoolHistory.Items(index).ToString().Split(ControlChars.Back)
 
                 dr = m_examineeData.Tables("dtExamineeSchoolHistory").NewRow()
 
@@ -427,7 +427,7 @@ Partial Public Class EmployInput
                 ''   値渡したが表示させない
                 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-                work = lstExamineeCompanyHistory.Items(index).ToString().Split(Chr(8))
+                work = lstExamineeCompanyHistory.Items(index).ToString().Split(ControlChars.Back)
 
 
                 dr = m_examineeData.Tables("dtExamineeCompanyHistory").NewRow()
@@ -702,11 +702,11 @@ Partial Public Class EmployInput
                 If timing <> String.Empty OrElse timing <> String.Empty Then
                     ' The name is padded to 40 characters so the timing column lines up. Insert(4,
                     ' "/") turns yyyyMM into yyyy/MM and needs at least four characters.
-                    lstExamineeQualification.Items.Add(String.Format("{0} {1}{2}", qualificationName, Chr(8), timing.Insert(4, "/")))
+                    lstExamineeQualification.Items.Add(String.Format("{0} {1}{2}", qualificationName, ControlChars.Back, timing.Insert(4, "/")))
                     ' This is the hidden twin of the visible entry: ID, timing, trimmed name and
                     ' row state, split on Chr(8) when collecting. The row state is taken from the
                     ' stored RowState column.
-                    lstQualificationID.Items.Add(String.Format("{1}{0}{2}{0}{3}{0}{4}", Chr(8), qualificationID, timing, qualificationName.Trim(), rowState))
+                    lstQualificationID.Items.Add(String.Format("{1}{0}{2}{0}{3}{0}{4}", ControlChars.Back, qualificationID, timing, qualificationName.Trim(), rowState))
                 End If
 
             Next
@@ -791,7 +791,7 @@ Partial Public Class EmployInput
                 '入学年月　卒業区分制御
                 lstExamineeSchoolHistory.Items.Add(String.Format("{0} {1}{2} {1}{3}" _
                                                                  , schoolName _
-                                                                 , Chr(8) _
+                                                                 , ControlChars.Back _
                                                                  , timing _
                                                                  , CType(dr("SchoolHistoryClass"), EnumDefine.GraduateClass)))
 
@@ -832,7 +832,7 @@ Partial Public Class EmployInput
                 '入社年月　勤続区分制御
                 lstExamineeCompanyHistory.Items.Add(String.Format("{0} {1}{2} {1}{3}" _
                                                                   , companyName _
-                                                                  , Chr(8) _
+                                                                  , ControlChars.Back _
                                                                   , timing _
                                                                   , CType(dr("CompanyHistoryClass"), EnumDefine.CampanyHistoryClass)))
 

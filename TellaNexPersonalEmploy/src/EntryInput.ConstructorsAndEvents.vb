@@ -203,17 +203,15 @@ Partial Public Class EntryInput
                 MoveNewApplicantData(False)
                 Dim i As Integer
                 For i = 0 To lstQualificationID.Items.Count - 1
-                    'ワーニング回避
-                    Dim AA1 As String = lstQualificationID.Items(i).ToString
                     ' Each qualification entry is one string whose fields are joined with
                     ' Chr(8), and field index 3 holds a DataRowState name. An entry with fewer
                     ' than four fields throws here, and the handler below shows the error.
-                    Splits = AA1.Split(Chr(8))
+                    Splits = lstQualificationID.Items(i).ToString.Split(ControlChars.Back)
                     ' After the copy, every qualification is marked Added, so it counts as a
                     ' new row for the copied applicant rather than an update of the source
                     ' applicant's rows.
                     Splits(3) = DataRowState.Added.ToString()
-                    lstQualificationID.Items(i) = Join(Splits, Chr(8))
+                    lstQualificationID.Items(i) = Join(Splits, ControlChars.Back)
                 Next
             End If
 
