@@ -24,15 +24,15 @@ Partial Public Class EmployInput
 
             'ヘッダ部
             checkObject.CheckNoSelect(Me.flpEntryClass)
-            checkObject.CheckLengthExceeds(Me.txtIntroducer, 40)
+            checkObject.CheckLengthExceeds(Me.txtIntroducer, AppRule.TEXT_INTRODUCER_LENGTH)
 
             'ヘッダ部（基本情報）
             checkObject.CheckNotInput(Me.txtFamilyName)
-            checkObject.CheckLengthExceeds(Me.txtFamilyName, 40)
+            checkObject.CheckLengthExceeds(Me.txtFamilyName, AppRule.TEXT_FAMILY_NAME_LENGTH)
             checkObject.CheckNotInput(Me.txtFirstName)
-            checkObject.CheckLengthExceeds(Me.txtFirstName, 40)
-            checkObject.CheckLengthExceeds(Me.txtFamilyNameKana, 40)
-            checkObject.CheckLengthExceeds(Me.txtFirstNameKana, 40)
+            checkObject.CheckLengthExceeds(Me.txtFirstName, AppRule.TEXT_FIRST_NAME_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtFamilyNameKana, AppRule.TEXT_FAMILY_NAME_KANA_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtFirstNameKana, AppRule.TEXT_FIRST_NAME_KANA_LENGTH)
             checkObject.CheckNoSelect(Me.flpSex)
             checkObject.CheckNotInput(Me.txtBirthday)
             ' A birthday must be present and exactly 10 characters long before it is checked as a
@@ -41,10 +41,10 @@ Partial Public Class EmployInput
             checkObject.CheckNotDate(Me.txtBirthday, Me.lblBirthdayTitle.Text)
             ' The era may be up to 4 characters, and the year, month and day up to 2 characters
             ' each.
-            checkObject.CheckLengthExceeds(Me.txtBirthdayEra, 4)
-            checkObject.CheckLengthExceeds(Me.txtBirthdayYear, 2)
-            checkObject.CheckLengthExceeds(Me.txtBirthdayMonth, 2)
-            checkObject.CheckLengthExceeds(Me.txtBirthdayDay, 2)
+            checkObject.CheckLengthExceeds(Me.txtBirthdayEra, AppRule.TEXT_BIRTHDAY_ERA_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtBirthdayYear, AppRule.TEXT_BIRTHDAY_YEAR_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtBirthdayMonth, AppRule.TEXT_BIRTHDAY_MONTH_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtBirthdayDay, AppRule.TEXT_BIRTHDAY_DAY_LENGTH)
 
             '両方が未入力、もしくはマスクが完成していない場合
             If Not Me.txtZipCodeP.MaskCompleted And _
@@ -57,21 +57,21 @@ Partial Public Class EmployInput
                     "どちらか必須入力です{0}" & _
                     "現住所または連絡先住所の郵便番号を入力して下さい", vbCrLf))
             End If
-            checkObject.CheckLengthExceeds(Me.txtPrefectureP, 8)
-            checkObject.CheckLengthExceeds(Me.txtCityP, 60)
-            checkObject.CheckLengthExceeds(Me.txtAddressNOP, 60)
-            checkObject.CheckLengthExceeds(Me.txtAddressOtherP, 60)
-            checkObject.CheckLengthExceeds(Me.txtTelephoneP, 15)
+            checkObject.CheckLengthExceeds(Me.txtPrefectureP, AppRule.TEXT_ADDRESS1_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtCityP, AppRule.TEXT_ADDRESS2_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtAddressNOP, AppRule.TEXT_ADDRESS3_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtAddressOtherP, AppRule.TEXT_ADDRESS4_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtTelephoneP, AppRule.TEXT_TELEPHONE_LENGTH)
 
-            checkObject.CheckLengthExceeds(Me.txtPrefectureC, 8)
-            checkObject.CheckLengthExceeds(Me.txtCityC, 60)
-            checkObject.CheckLengthExceeds(Me.txtAddressNOC, 60)
-            checkObject.CheckLengthExceeds(Me.txtAddressOtherC, 60)
-            checkObject.CheckLengthExceeds(Me.txtTelephoneC, 15)
-            checkObject.CheckLengthExceeds(Me.txtPortablephone, 15)
+            checkObject.CheckLengthExceeds(Me.txtPrefectureC, AppRule.TEXT_ADDRESS1_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtCityC, AppRule.TEXT_ADDRESS2_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtAddressNOC, AppRule.TEXT_ADDRESS3_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtAddressOtherC, AppRule.TEXT_ADDRESS4_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtTelephoneC, AppRule.TEXT_TELEPHONE_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtPortablephone, AppRule.TEXT_PORTABLE_LENGTH)
             ' Both mail address fields allow up to 60 characters.
-            checkObject.CheckLengthExceeds(Me.txtMailAddress, 60)
-            checkObject.CheckLengthExceeds(Me.txtPortableMailAddress, 60)
+            checkObject.CheckLengthExceeds(Me.txtMailAddress, AppRule.TEXT_MAILADDRESS_LENGTH)
+            checkObject.CheckLengthExceeds(Me.txtPortableMailAddress, AppRule.TEXT_MAILADDRESS_LENGTH)
 
 
         Catch inputEx As InputItemCheckException
