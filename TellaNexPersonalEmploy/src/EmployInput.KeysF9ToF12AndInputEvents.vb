@@ -409,7 +409,7 @@ Partial Public Class EmployInput
     ''' <param name="sender">呼び出し元のオブジェクト</param>
     ''' <param name="e">イベント引数</param>
     ''' <remarks></remarks>
-    Private Sub kanaLaseName_Converted(ByVal sender As Object, ByVal e As ConvertedEventArgs) Handles kanaFamilyName.Converted
+    Private Sub kanaFamilyName_Converted(ByVal sender As Object, ByVal e As ConvertedEventArgs) Handles kanaFamilyName.Converted
         ' Only readings that pass IsNarrow are used. The widened text is appended, not assigned,
         ' so the reading grows with each Converted event.
         If CheckUtility.IsNarrow(e.FuriganaString) Then
@@ -636,7 +636,7 @@ Partial Public Class EmployInput
             '学校名称
             '取得年月（年・月）
             '区分
-            schoolHistorys = schoolHistory.Split(CChar(ControlChars.Back))
+            schoolHistorys = schoolHistory.Split(ControlChars.Back)
             ' Trim drops the 40-character padding and the space before each Chr(8).
             Me.txtSchoolName.Text = schoolHistorys(0).Trim
             Me.txtTimingS.Text = schoolHistorys(1).Trim

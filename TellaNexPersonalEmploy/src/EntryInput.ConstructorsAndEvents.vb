@@ -877,7 +877,7 @@ Partial Public Class EntryInput
     ''' <remarks>
     ''' フリガナに変換する
     ''' </remarks>
-    Private Sub kanaLaseName_Converted(ByVal sender As Object, ByVal e As Smart.Common.ClassLibrary.ConvertedEventArgs) _
+    Private Sub kanaFamilyName_Converted(ByVal sender As Object, ByVal e As Smart.Common.ClassLibrary.ConvertedEventArgs) _
         Handles kanaFamilyName.Converted
         'ひらがなが入った時だけ、カナに置き換えたものを与える
         If CheckUtility.IsNarrow(e.FuriganaString) = True Then
