@@ -69,6 +69,7 @@ Partial Public Class EmployInput
         Dim Work_QualificationName As String = String.Empty                 '資格名
         Dim Work_Timing As String = String.Empty                            '時期
         Dim tmpExamineeQualificationIndex As Integer = -1                   '資格情報のインデックスを格納する。
+        Dim displayEntryMoved As Boolean = False                            '表示側の資格を先頭に移したか
         Dim j As Integer
 
         Try
@@ -100,6 +101,7 @@ Partial Public Class EmployInput
                         If Not Me.lstExamineeQualification.Items(tmpExamineeQualificationIndex).Equals(prmListData) Then
                             Me.lstExamineeQualification.Items.RemoveAt(tmpExamineeQualificationIndex)
                             Me.lstExamineeQualification.Items.Insert(0, prmListData)
+                            displayEntryMoved = True
                         End If
 
                         '資格IDを取得する
@@ -160,11 +162,11 @@ Partial Public Class EmployInput
 
                         '資格情報を指定のインデックスより削除して先頭に追加
                         ' The updated ID record goes to the same position as its display entry.
-                        If Me.lstExamineeQualification.Items(tmpExamineeQualificationIndex).Equals(String.Format("{0} {1}{2}", PadRight(Work_QualificationName, 40, " "c), ControlChars.Back, Me.txtTimingQ.Text)) Then
-                            Me.lstQualificationID.Items(tmpExamineeQualificationIndex) = prmListData
-                        Else
+                        If displayEntryMoved Then
                             Me.lstQualificationID.Items.RemoveAt(tmpExamineeQualificationIndex)
                             Me.lstQualificationID.Items.Insert(0, prmListData)
+                        Else
+                            Me.lstQualificationID.Items(tmpExamineeQualificationIndex) = prmListData
                         End If
                     Else
                         'データを編集
