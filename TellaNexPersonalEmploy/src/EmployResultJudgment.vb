@@ -538,12 +538,8 @@ Public Class EmployResultJudgment
 
             resultExamineeData.Merge(resultTable)
 
-            ' 編集中のセル・行を確定する
-            dgvEmployResultInfo.EndEdit()
-
             ' データグリッドビューの行数分処理を行う
             For Each row As DataGridViewRow In dgvEmployResultInfo.Rows
-                CType(row.DataBoundItem, DataRowView).EndEdit()
                 resultRecord = CType(row.DataBoundItem, DataRowView).Row
 
                 ' Each modified grid row adds exactly one dtExaminee row and one dtExamineeTest
