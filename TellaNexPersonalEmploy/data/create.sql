@@ -6,12 +6,12 @@
 
 -- ==== master tables ====
 
--- 操作者マスタ
+-- 操作者マスタ (AccountPassword はソルトとハッシュ。mtOperatorB が作る)
 CREATE TABLE IF NOT EXISTS "mtOperator" (
     "OperatorID"        numeric(9)   NOT NULL,
     "OperatorName"      varchar(40)  NOT NULL DEFAULT '',
     "AccountID"         varchar(20)  NOT NULL,
-    "AccountPassword"   varchar(20)  NOT NULL DEFAULT '',
+    "AccountPassword"   varchar(100) NOT NULL DEFAULT '',
     "Authority"         varchar(2)   NOT NULL DEFAULT '9',
     CONSTRAINT "pk_mtOperator" PRIMARY KEY ("OperatorID"),
     CONSTRAINT "uq_mtOperator_AccountID" UNIQUE ("AccountID")

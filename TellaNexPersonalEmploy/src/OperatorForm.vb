@@ -813,7 +813,8 @@ Public Class OperatorForm
             checkLib.CheckLengthExceeds(txtOperatorName, 40)
             checkLib.CheckNotInput(txtAccountID)
             checkLib.CheckLengthExceeds(txtAccountID, 20)
-            checkLib.CheckNotInput(txtAccountPassword)
+            ' 保存したパスワードは読み戻さないので、既存の操作者では空のまま登録すると変わらない
+            If m_editMode = DataRowState.Added Then checkLib.CheckNotInput(txtAccountPassword)
             checkLib.CheckLengthExceeds(txtAccountPassword, 20)
 
         Catch ex As Exception

@@ -117,6 +117,14 @@ Public Class StartupLoginMenuTests
             Dim shown As Shown = Answering(Sub() Press(form, "btnF12"))
             Assert.Equal(New String() {"登録しますか？", "完了しました"}, shown.Messages.ToArray())
             Assert.Equal(CDec(newID), CDec(New mtOperatorB().GetAccountInfo("saiyo" & newID, "pass" & newID)("OperatorID")))
+            ' The password is stored hashed and not read back; an edit that leaves the box empty keeps it.
+            Assert.NotEqual(CObj("pass" & newID), New DataBaseB().Scalar("SELECT ""AccountPassword"" FROM ""mtOperator"" WHERE ""OperatorID"" = @p0", CDec(newID)))
+            Answering(Sub() Press(form, "btnF6"))
+            Answering(Sub() Press(form, "btnF7"))
+            Assert.Equal(String.Empty, GetField(Of Control)(form, "txtAccountPassword").Text)
+            GetField(Of Control)(form, "txtOperatorName").Text = "採用担当者"
+            Assert.Equal(New String() {"登録しますか？", "完了しました"}, Answering(Sub() Press(form, "btnF12")).Messages.ToArray())
+            Assert.NotNull(New mtOperatorB().GetAccountInfo("saiyo" & newID, "pass" & newID))
 
             shown = Answering(Sub() Press(form, "btnF7"))
             Assert.Equal(New String() {"次のデータはありません"}, shown.Messages.ToArray())

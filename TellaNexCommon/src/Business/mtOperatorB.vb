@@ -1,4 +1,5 @@
 Imports System.Data
+Imports System.Security.Cryptography
 
 Namespace Business
 
@@ -7,13 +8,14 @@ Namespace Business
     ''' </summary>
     ''' <remarks>
     ''' 取得する表は OperatorID, OperatorName, AccountID, AccountPassword, Authority と
-    ''' 文字列の行状態列 RowState("Unchanged")を持つ。
+    ''' 文字列の行状態列 RowState("Unchanged")を持つ。パスワードはソルト付きのハッシュで保存し、
+    ''' 取得する AccountPassword は常に空文字(保存したものは読み戻さない)。
     ''' </remarks>
     Public Class mtOperatorB
 
         ''' <summary>取得列</summary>
         Private Const SELECT_COLUMNS As String = _
-            """OperatorID"", ""OperatorName"", ""AccountID"", ""AccountPassword"", ""Authority"", 'Unchanged'::text AS ""RowState"""
+            """OperatorID"", ""OperatorName"", ""AccountID"", ''::text AS ""AccountPassword"", ""Authority"", 'Unchanged'::text AS ""RowState"""
 
         ''' <summary>データベース処理</summary>
         Private m_db As DataBaseB
@@ -39,7 +41,7 @@ Namespace Business
         Public Function Initialize() As Integer
             Return m_db.Execute("INSERT INTO ""mtOperator"" (""OperatorID"", ""OperatorName"", ""AccountID"", ""AccountPassword"", ""Authority"") " & _
                                 "VALUES (@p0, @p1, @p2, @p3, @p4) ON CONFLICT DO NOTHING", _
-                                1D, "管理者", "administrator", "administrator", "9")
+                                1D, "管理者", "administrator", HashPassword("administrator"), "9")
         End Function
 
         ''' <summary>
@@ -49,11 +51,12 @@ Namespace Business
         ''' <param name="password">パスワード</param>
         ''' <returns>一致した行(なければ Nothing)</returns>
         Public Function GetAccountInfo(ByVal accountID As String, ByVal password As String) As DataRow
-            Dim dt As DataTable = m_db.Fill("SELECT " & SELECT_COLUMNS & " FROM ""mtOperator"" " & _
-                                            "WHERE ""AccountID"" = @p0 AND ""AccountPassword"" = @p1 ORDER BY ""OperatorID""", _
-                                            If(accountID, String.Empty), If(password, String.Empty))
-            If dt.Rows.Count = 0 Then Return Nothing
-            Return dt.Rows(0)
+            Dim dt As DataTable = m_db.Fill("SELECT " & SELECT_COLUMNS & ", ""AccountPassword"" AS ""PasswordHash"" FROM ""mtOperator"" " & _
+                                            "WHERE ""AccountID"" = @p0 ORDER BY ""OperatorID""", If(accountID, String.Empty))
+            For Each row As DataRow In dt.Rows
+                If IsPasswordOf(row("PasswordHash").ToString, If(password, String.Empty)) Then Return row
+            Next
+            Return Nothing
         End Function
 
         ''' <summary>
@@ -99,7 +102,7 @@ Namespace Business
         ''' <summary>
         ''' 行状態列(RowState)に従って操作者を登録・更新・削除する
         ''' </summary>
-        ''' <param name="table">操作者の表("Added":追加、"Modified":更新、"Deleted":削除、それ以外は何もしない)</param>
+        ''' <param name="table">操作者の表("Added":追加、"Modified":更新(パスワードが空なら保存済みのまま)、"Deleted":削除、それ以外は何もしない)</param>
         ''' <returns>処理した件数</returns>
         Public Function Excute(ByVal table As DataTable) As Integer
             Dim count As Integer = 0
@@ -107,17 +110,20 @@ Namespace Business
                 Sub()
                     For Each row As DataRow In table.Rows
                         If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then Continue For
+                        Dim password As String = TextOf(row("AccountPassword"))
+                        If password <> String.Empty Then password = HashPassword(password)
                         Select Case DataBaseB.GetRowStateText(row)
                             Case DataRowState.Added.ToString
                                 count += m_db.Execute("INSERT INTO ""mtOperator"" (""OperatorID"", ""OperatorName"", ""AccountID"", ""AccountPassword"", ""Authority"") " & _
                                                       "VALUES (@p0, @p1, @p2, @p3, @p4)", _
                                                       CDec(row("OperatorID")), TextOf(row("OperatorName")), TextOf(row("AccountID")), _
-                                                      TextOf(row("AccountPassword")), TextOf(row("Authority")))
+                                                      password, TextOf(row("Authority")))
                             Case DataRowState.Modified.ToString
                                 count += m_db.Execute("UPDATE ""mtOperator"" SET ""OperatorName"" = @p1, ""AccountID"" = @p2, " & _
-                                                      """AccountPassword"" = @p3, ""Authority"" = @p4 WHERE ""OperatorID"" = @p0", _
+                                                      """AccountPassword"" = CASE WHEN @p3 = '' THEN ""AccountPassword"" ELSE @p3 END, " & _
+                                                      """Authority"" = @p4 WHERE ""OperatorID"" = @p0", _
                                                       CDec(row("OperatorID")), TextOf(row("OperatorName")), TextOf(row("AccountID")), _
-                                                      TextOf(row("AccountPassword")), TextOf(row("Authority")))
+                                                      password, TextOf(row("Authority")))
                             Case DataRowState.Deleted.ToString
                                 count += m_db.Execute("DELETE FROM ""mtOperator"" WHERE ""OperatorID"" = @p0", CDec(row("OperatorID")))
                         End Select
@@ -133,6 +139,26 @@ Namespace Business
         ''' <returns>削除した件数</returns>
         Public Function DeleteOperatorData(ByVal operatorID As Decimal) As Integer
             Return m_db.Execute("DELETE FROM ""mtOperator"" WHERE ""OperatorID"" = @p0", operatorID)
+        End Function
+
+        ''' <summary>
+        ''' パスワードを保存する形(ソルトとPBKDF2のハッシュのBase64を「:」でつなぐ)にする
+        ''' </summary>
+        Private Shared Function HashPassword(ByVal password As String) As String
+            Using derive As New Rfc2898DeriveBytes(password, 16, 10000, HashAlgorithmName.SHA256)
+                Return Convert.ToBase64String(derive.Salt) & ":" & Convert.ToBase64String(derive.GetBytes(32))
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' 保存したハッシュがパスワードのものか
+        ''' </summary>
+        Private Shared Function IsPasswordOf(ByVal stored As String, ByVal password As String) As Boolean
+            Dim parts() As String = stored.Split(":"c)
+            If parts.Length <> 2 Then Return False
+            Using derive As New Rfc2898DeriveBytes(password, Convert.FromBase64String(parts(0)), 10000, HashAlgorithmName.SHA256)
+                Return Convert.ToBase64String(derive.GetBytes(32)) = parts(1)
+            End Using
         End Function
 
         ''' <summary>
