@@ -135,6 +135,11 @@ Public Class EmployInputTests
             Assert.Equal("日本商事", Box(form, "txtCompanyName").Text)
             Assert.Empty(Items(form, "lstExamineeCompanyHistory"))
 
+            Box(form, "txtSchoolName").Text = "東都大学"
+            Box(form, "txtTimingS").Text = "2008/13"
+            Box(form, "cboSchoolHistoryClass").Text = "卒業"
+            Assert.Equal(shown.Messages.ToArray(), Answering(Sub() PressOn(form, "tbpExamineeSchoolHistory", "btnUpdateExamineeSchoolHistory")).Messages.ToArray())
+            Assert.Equal("2008/13", Box(form, "txtTimingS").Text)
             Box(form, "txtSchoolName").Text = String.Empty
             Assert.Empty(Answering(Sub() PressOn(form, "tbpExamineeSchoolHistory", "btnUpdateExamineeSchoolHistory")).Messages)
 
