@@ -17,6 +17,10 @@ Namespace Business
         Private Const SELECT_COLUMNS As String = _
             """OperatorID"", ""OperatorName"", ""AccountID"", ''::text AS ""AccountPassword"", ""Authority"", 'Unchanged'::text AS ""RowState"""
 
+        ''' <summary>パスワードのハッシュ(PBKDF2)の繰り返し回数とバイト数。保存と照合で同じ値を使う</summary>
+        Private Const HASH_ITERATIONS As Integer = 10000
+        Private Const HASH_BYTES As Integer = 32
+
         ''' <summary>データベース処理</summary>
         Private m_db As DataBaseB
 
@@ -145,8 +149,8 @@ Namespace Business
         ''' パスワードを保存する形(ソルトとPBKDF2のハッシュのBase64を「:」でつなぐ)にする
         ''' </summary>
         Private Shared Function HashPassword(ByVal password As String) As String
-            Using derive As New Rfc2898DeriveBytes(password, 16, 10000, HashAlgorithmName.SHA256)
-                Return Convert.ToBase64String(derive.Salt) & ":" & Convert.ToBase64String(derive.GetBytes(32))
+            Using derive As New Rfc2898DeriveBytes(password, 16, HASH_ITERATIONS, HashAlgorithmName.SHA256)
+                Return Convert.ToBase64String(derive.Salt) & ":" & Convert.ToBase64String(derive.GetBytes(HASH_BYTES))
             End Using
         End Function
 
@@ -156,8 +160,8 @@ Namespace Business
         Private Shared Function IsPasswordOf(ByVal stored As String, ByVal password As String) As Boolean
             Dim parts() As String = stored.Split(":"c)
             If parts.Length <> 2 Then Return False
-            Using derive As New Rfc2898DeriveBytes(password, Convert.FromBase64String(parts(0)), 10000, HashAlgorithmName.SHA256)
-                Return Convert.ToBase64String(derive.GetBytes(32)) = parts(1)
+            Using derive As New Rfc2898DeriveBytes(password, Convert.FromBase64String(parts(0)), HASH_ITERATIONS, HashAlgorithmName.SHA256)
+                Return Convert.ToBase64String(derive.GetBytes(HASH_BYTES)) = parts(1)
             End Using
         End Function
 
